@@ -1,0 +1,4 @@
+Partial Class frmInpHari
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmShowRing
+    Inherits System.Windows.Forms.Form
+
+End Class
