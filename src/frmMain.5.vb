@@ -54,10 +54,10 @@ Partial Public Class frmMain
                                 CStr(mTeki.nchkNoWeb) + "|" +
                                 CStr(mTeki.nchkP075) + "|||||" + vbCrLf)
 
-        ' Also 25 fields. nchkKAP and nchkSType are fields 1 and 2, fields 3 to 11 are empty,
-        ' nOptionRingF is field 12, and fields 13 to 25 are empty.
+        ' Also 25 fields. nchkKAP, nchkSType and nchkPinHari are fields 1 to 3, fields 4 to 11
+        ' are empty, nOptionRingF is field 12, and fields 13 to 25 are empty.
         writer.Write("KANKYOU=" + CStr(mKankyou.nchkKAP) + "|" +
-                                    CStr(mKankyou.nchkSType) + "|||" +
+                                    CStr(mKankyou.nchkSType) + "|" + CStr(mKankyou.nchkPinHari) + "||" +
                                     "|||||||" + CStr(mKankyou.nOptionRingF) + "|||||||||||||" + vbCrLf)
 
         '
@@ -310,7 +310,7 @@ Partial Public Class frmMain
                                                 CStr(.nMuSyubetu_3) + "|" +
                                                 CStr(.ret_Setugou_6) + "|" +
                                                 .sMuHokyouType_AK + "|" +
-                                                .nMuHokyouType + "|" +
+                                                CStr(.nMuHokyouType) + "|" +
                                                 CStr(.nR1) + "|" +
                                                 CStr(.nR2) + "|" +
                                                 CStr(.nR3) + "|" +
