@@ -166,6 +166,7 @@ Partial Public Class frmMain
 
         'NG項目
         '-----------------------------------------------------
+        Call Set_NGList()
         For i = 1 To nNGList
             With mNGList(i)
                 If .nFlag = 1 Then

@@ -1,0 +1,75 @@
+Public Class dlgInpStress
+
+    ''' <summary>
+    ''' Stresses are kept in iR in MN·m and MN and shown here in kN·m and kN (x1000), as in the
+    ''' stress columns of frmInpHari's ring grid. OK stores them as that grid does
+    ''' (Round_6mm(value / 1000)) and sets nInpStress to 1, so the recheck in frmShowRing and the
+    ''' later calculations use the entered values. A non-numeric entry is refused.
+    ''' </summary>
+    Private Sub OK_Button_Click(sender As System.Object, e As System.EventArgs) Handles OK_Button.Click
+        Dim t As TextBox
+        For Each t In New TextBox() {txtMhl, txtQhl, txtMhy1, txtQhy1, txtMhy2, txtQhy2, txtMhp1, txtQhp1, txtMhp2, txtQhp2}
+            If Not IsNumeric(t.Text) Then
+                MsgBox("応力には数値を入力してください。", MsgBoxStyle.Exclamation, "個別応力入力")
+                t.Focus()
+                t.SelectAll()
+                Exit Sub
+            End If
+        Next t
+
+        iR.inpMhl = Round_6mm(CDbl(txtMhl.Text) / 1000)
+        iR.inpQhl = Round_6mm(CDbl(txtQhl.Text) / 1000)
+        iR.inpMhy1 = Round_6mm(CDbl(txtMhy1.Text) / 1000)
+        iR.inpQhy1 = Round_6mm(CDbl(txtQhy1.Text) / 1000)
+        iR.inpMhy2 = Round_6mm(CDbl(txtMhy2.Text) / 1000)
+        iR.inpQhy2 = Round_6mm(CDbl(txtQhy2.Text) / 1000)
+        iR.inpMhp1 = Round_6mm(CDbl(txtMhp1.Text) / 1000)
+        iR.inpQhp1 = Round_6mm(CDbl(txtQhp1.Text) / 1000)
+        iR.inpMhp2 = Round_6mm(CDbl(txtMhp2.Text) / 1000)
+        iR.inpQhp2 = Round_6mm(CDbl(txtQhp2.Text) / 1000)
+        iR.nInpStress = 1
+
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub Cancel_Button_Click(sender As System.Object, e As System.EventArgs) Handles Cancel_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
+    End Sub
+
+    ''' <summary>
+    ''' The dialog is used through its default instance for whichever ring iR holds, so the boxes
+    ''' are filled each time it is shown: the entered stresses when there are any, otherwise the
+    ''' computed ones (OH_d*) as a starting point. Three decimals keep the stored precision
+    ''' (Round_6mm of MN·m), so entered values come back unchanged.
+    ''' </summary>
+    Private Sub dlgInpStress_VisibleChanged(sender As Object, e As System.EventArgs) Handles Me.VisibleChanged
+        If Not Me.Visible Then Exit Sub
+        Me.Text = "個別応力入力 - " & iR.sRingNo
+        If iR.nInpStress = 1 Then
+            txtMhl.Text = Format(iR.inpMhl * 1000, "0.0##")
+            txtQhl.Text = Format(iR.inpQhl * 1000, "0.0##")
+            txtMhy1.Text = Format(iR.inpMhy1 * 1000, "0.0##")
+            txtQhy1.Text = Format(iR.inpQhy1 * 1000, "0.0##")
+            txtMhy2.Text = Format(iR.inpMhy2 * 1000, "0.0##")
+            txtQhy2.Text = Format(iR.inpQhy2 * 1000, "0.0##")
+            txtMhp1.Text = Format(iR.inpMhp1 * 1000, "0.0##")
+            txtQhp1.Text = Format(iR.inpQhp1 * 1000, "0.0##")
+            txtMhp2.Text = Format(iR.inpMhp2 * 1000, "0.0##")
+            txtQhp2.Text = Format(iR.inpQhp2 * 1000, "0.0##")
+        Else
+            txtMhl.Text = Format(iR.OH_dMhl * 1000, "0.0##")
+            txtQhl.Text = Format(iR.OH_dQhl * 1000, "0.0##")
+            txtMhy1.Text = Format(iR.OH_dMhy1 * 1000, "0.0##")
+            txtQhy1.Text = Format(iR.OH_dQhy1 * 1000, "0.0##")
+            txtMhy2.Text = Format(iR.OH_dMhy2 * 1000, "0.0##")
+            txtQhy2.Text = Format(iR.OH_dQhy2 * 1000, "0.0##")
+            txtMhp1.Text = Format(iR.OH_dMhp1 * 1000, "0.0##")
+            txtQhp1.Text = Format(iR.OH_dQhp1 * 1000, "0.0##")
+            txtMhp2.Text = Format(iR.OH_dMhp2 * 1000, "0.0##")
+            txtQhp2.Text = Format(iR.OH_dQhp2 * 1000, "0.0##")
+        End If
+        txtMhl.Select()
+    End Sub
+End Class
