@@ -70,7 +70,7 @@ Partial Class frmRegion
         Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
         Me.TableLayoutPanel1.RowCount = 1
         Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 50.0!))
-        Me.TableLayoutPanel1.Size = New System.Drawing.Size(146, 27)
+        Me.TableLayoutPanel1.Size = New System.Drawing.Size(146, 29)
         Me.TableLayoutPanel1.TabIndex = 3
         '
         'OK_Button
@@ -78,7 +78,7 @@ Partial Class frmRegion
         Me.OK_Button.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.OK_Button.Location = New System.Drawing.Point(3, 3)
         Me.OK_Button.Name = "OK_Button"
-        Me.OK_Button.Size = New System.Drawing.Size(67, 21)
+        Me.OK_Button.Size = New System.Drawing.Size(67, 23)
         Me.OK_Button.TabIndex = 0
         Me.OK_Button.Text = "適用"
         '
@@ -87,7 +87,7 @@ Partial Class frmRegion
         Me.Cancel_Button.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.Cancel_Button.Location = New System.Drawing.Point(76, 3)
         Me.Cancel_Button.Name = "Cancel_Button"
-        Me.Cancel_Button.Size = New System.Drawing.Size(67, 21)
+        Me.Cancel_Button.Size = New System.Drawing.Size(67, 23)
         Me.Cancel_Button.TabIndex = 1
         Me.Cancel_Button.Text = "閉じる"
         '
@@ -303,7 +303,6 @@ Partial Class frmRegion
         Me.nudP150.Name = "nudP150"
         Me.nudP150.Size = New System.Drawing.Size(70, 19)
         Me.nudP150.TabIndex = 0
-        Me.nudP150.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'lblP150
         '
@@ -323,7 +322,6 @@ Partial Class frmRegion
         Me.nudPD.Name = "nudPD"
         Me.nudPD.Size = New System.Drawing.Size(70, 19)
         Me.nudPD.TabIndex = 2
-        Me.nudPD.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'lblPD
         '
