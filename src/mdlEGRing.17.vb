@@ -43,6 +43,9 @@ Partial Module mdlEGRing
             mTeki.dD_1500 = Val(ar(4))
             mTeki.nindexd100 = Val(ar(5))
             mTeki.nindexd750 = Val(ar(6))
+            ' The checks read the sizes, so they follow the indexes as dlgTekiyou's OK sets them.
+            mTeki.dd_100 = DD100(mTeki.nindexd100)
+            mTeki.dd_750 = DD750(mTeki.nindexd750)
             mTeki.n2D = Val(ar(7))
             mTeki.nD3 = Val(ar(8))
             mTeki.dP_075 = Val(ar(9))
