@@ -80,7 +80,7 @@ Partial Class dlgTekiyou
         Me.OK_Button.Anchor = System.Windows.Forms.AnchorStyles.Bottom
         Me.OK_Button.Location = New System.Drawing.Point(194, 374)
         Me.OK_Button.Name = "OK_Button"
-        Me.OK_Button.Size = New System.Drawing.Size(67, 21)
+        Me.OK_Button.Size = New System.Drawing.Size(67, 23)
         Me.OK_Button.TabIndex = 22
         Me.OK_Button.Text = "OK"
         '
@@ -90,7 +90,7 @@ Partial Class dlgTekiyou
         Me.Cancel_Button.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Cancel_Button.Location = New System.Drawing.Point(267, 374)
         Me.Cancel_Button.Name = "Cancel_Button"
-        Me.Cancel_Button.Size = New System.Drawing.Size(67, 21)
+        Me.Cancel_Button.Size = New System.Drawing.Size(67, 23)
         Me.Cancel_Button.TabIndex = 23
         Me.Cancel_Button.Text = "キャンセル"
         '
@@ -391,7 +391,7 @@ Partial Class dlgTekiyou
         Me.btnDefault.Anchor = System.Windows.Forms.AnchorStyles.Bottom
         Me.btnDefault.Location = New System.Drawing.Point(12, 374)
         Me.btnDefault.Name = "btnDefault"
-        Me.btnDefault.Size = New System.Drawing.Size(115, 21)
+        Me.btnDefault.Size = New System.Drawing.Size(115, 23)
         Me.btnDefault.TabIndex = 21
         Me.btnDefault.Text = "デフォルトに戻す"
         Me.btnDefault.UseVisualStyleBackColor = True
