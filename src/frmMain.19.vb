@@ -324,6 +324,8 @@ Partial Public Class frmMain
         mMuhokyou.fSetMuhokyou = False
         mMuhokyou.fSetFirstMuList = False
         Set_Btn()
+        Set_Muhokyou_Btn()
+        Set_Menu_Muhokyou()
         mDoc.fEdit = False
         mDoc.sFileName = "新規"
         Set_DocPath(mDoc.sDirectoryName & "\" & mDoc.sFileName)

@@ -44,6 +44,8 @@ Partial Public Class frmMain
 
         ReDim mMuhokyou.mHokyouType(11)
 
+        frmRegion.Set_Default()
+
         ' ログインチェック
         get_DBPath()
         Load_Ini()

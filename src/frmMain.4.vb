@@ -273,6 +273,8 @@ Partial Public Class frmMain
 
             mMuhokyou.fSetMuhokyou = False
             mMuhokyou.fSetFirstMuList = False
+            Set_Muhokyou_Btn()
+            Set_Menu_Muhokyou()
             ' A return value of 0 means the file loaded. The no-reinforcement flags are cleared
             ' even if the load fails.
             If Load_KAP_csv(ofd.FileName) = 0 Then
@@ -312,6 +314,8 @@ Partial Public Class frmMain
 
             mMuhokyou.fSetMuhokyou = False
             mMuhokyou.fSetFirstMuList = False
+            Set_Muhokyou_Btn()
+            Set_Menu_Muhokyou()
 
             If Load_KAPRange_csv(ofd.FileName) = 0 Then
 
@@ -356,6 +360,8 @@ Partial Public Class frmMain
 
             mMuhokyou.fSetMuhokyou = False
             mMuhokyou.fSetFirstMuList = False
+            Set_Muhokyou_Btn()
+            Set_Menu_Muhokyou()
 
 
             If Load_RINGCSV_csv(ofd.FileName) = 0 Then

@@ -9,7 +9,7 @@ Public Class frmRegion
     Private Const sSigns As String = "ABCDEFGHIJK"
 
     ' The row Load_EGD uses when the file has none: 大梁/剛-剛, 無補強/補強/不可, only 「－」 and A on.
-    Private Function Default_HokyouType(ByVal i As Integer) As typeHokyouType
+    Private Shared Function Default_HokyouType(ByVal i As Integer) As typeHokyouType
         Dim t As typeHokyouType
         If i = 0 Then
             t.sSign = "－"
@@ -30,6 +30,18 @@ Public Class frmRegion
         Return t
     End Function
 
+    ' Load_EGD's defaults for the table, the hole limits and the pitch factors (a new document: frmMain_Load).
+    Friend Shared Sub Set_Default()
+        For i As Integer = 0 To 11
+            mMuhokyou.mHokyouType(i) = Default_HokyouType(i)
+        Next
+        With mMuhokyou
+            .nIndex_D1 = 0 : .nIndex_D2 = 1 : .nIndex_D3 = 2 : .nIndex_D4 = 3 : .nIndex_D5 = 5 : .nIndex_D6 = 10
+            .dP_150 = 1.5
+            .dP_D = 1.0
+        End With
+    End Sub
+
     ' Adds a value missing from a combo column so that the grid can show it.
     Private Sub Add_Item(ByVal col As System.Windows.Forms.DataGridViewComboBoxColumn, ByVal s As String)
         If Not col.Items.Contains(s) Then col.Items.Add(s)
@@ -47,8 +59,6 @@ Public Class frmRegion
         dgvType.Rows.Clear()
         For i = 1 To 11
             t = mMuhokyou.mHokyouType(i)
-            ' A new document has no table yet (nothing sets it but Load_EGD): show Load_EGD's defaults.
-            If t.sSign = "" Then t = Default_HokyouType(i)
             Add_Item(colSetugou, t.sHoSetugou_6)
             Add_Item(colType1, t.sHoType_1)
             Add_Item(colType2, t.sHoType_2)
@@ -60,26 +70,14 @@ Public Class frmRegion
         dgvType.Rows(0).Cells(colOnOff.Index).ReadOnly = True
 
         With mMuhokyou
-            If .dP_150 = 0 And .dP_D = 0 Then
-                ' Not set yet: Load_EGD's defaults
-                cmbD1.SelectedIndex = 0
-                cmbD2.SelectedIndex = 1
-                cmbD3.SelectedIndex = 2
-                cmbD4.SelectedIndex = 3
-                cmbD5.SelectedIndex = 5
-                cmbD6.SelectedIndex = 10
-                nudP150.Value = 1.5D
-                nudPD.Value = 1D
-            Else
-                cmbD1.SelectedIndex = .nIndex_D1
-                cmbD2.SelectedIndex = .nIndex_D2
-                cmbD3.SelectedIndex = .nIndex_D3
-                cmbD4.SelectedIndex = .nIndex_D4
-                cmbD5.SelectedIndex = .nIndex_D5
-                cmbD6.SelectedIndex = .nIndex_D6
-                nudP150.Value = CDec(.dP_150)
-                nudPD.Value = CDec(.dP_D)
-            End If
+            cmbD1.SelectedIndex = .nIndex_D1
+            cmbD2.SelectedIndex = .nIndex_D2
+            cmbD3.SelectedIndex = .nIndex_D3
+            cmbD4.SelectedIndex = .nIndex_D4
+            cmbD5.SelectedIndex = .nIndex_D5
+            cmbD6.SelectedIndex = .nIndex_D6
+            nudP150.Value = CDec(.dP_150)
+            nudPD.Value = CDec(.dP_D)
         End With
     End Sub
 
@@ -89,9 +87,6 @@ Public Class frmRegion
         Dim fMain As frmMain
 
         dgvType.EndEdit()
-
-        ' 「－」 (row 0) is edited nowhere; it only needs its sign for the file.
-        If mMuhokyou.mHokyouType(0).sSign = "" Then mMuhokyou.mHokyouType(0) = Default_HokyouType(0)
 
         For i = 1 To 11
             r = dgvType.Rows(i - 1)

@@ -14,56 +14,54 @@ Partial Module mdlEGRing
         Select Case tmuZone
             Case "Ⅰ"
                 Select Case tMuHokyouType
-                    ' A and B both read row 1, so every later letter sits one row earlier than its
-                    ' position in the alphabet: C is row 2 and K is row 10. Table rows must keep
-                    ' this order.
+                    ' Row 1 is A ... row 11 is K, as Load_EGD, Write_EGD and frmRegion number them.
                     Case "A"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(1).sHoType_1)
                     Case "B"
-                        fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(1).sHoType_1)
-                    Case "C"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(2).sHoType_1)
-                    Case "D"
+                    Case "C"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(3).sHoType_1)
-                    Case "E"
+                    Case "D"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(4).sHoType_1)
-                    Case "F"
+                    Case "E"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(5).sHoType_1)
-                    Case "G"
+                    Case "F"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(6).sHoType_1)
-                    Case "H"
+                    Case "G"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(7).sHoType_1)
-                    Case "I"
+                    Case "H"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(8).sHoType_1)
-                    Case "J"
+                    Case "I"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(9).sHoType_1)
-                    Case "K"
+                    Case "J"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(10).sHoType_1)
+                    Case "K"
+                        fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(11).sHoType_1)
                 End Select
             Case "Ⅱ"
                 Select Case tMuHokyouType
                     Case "A"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(1).sHoType_2)
                     Case "B"
-                        fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(1).sHoType_2)
-                    Case "C"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(2).sHoType_2)
-                    Case "D"
+                    Case "C"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(3).sHoType_2)
-                    Case "E"
+                    Case "D"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(4).sHoType_2)
-                    Case "F"
+                    Case "E"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(5).sHoType_2)
-                    Case "G"
+                    Case "F"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(6).sHoType_2)
-                    Case "H"
+                    Case "G"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(7).sHoType_2)
-                    Case "I"
+                    Case "H"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(8).sHoType_2)
-                    Case "J"
+                    Case "I"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(9).sHoType_2)
-                    Case "K"
+                    Case "J"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(10).sHoType_2)
+                    Case "K"
+                        fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(11).sHoType_2)
 
                 End Select
             Case "Ⅲ"
@@ -71,25 +69,25 @@ Partial Module mdlEGRing
                     Case "A"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(1).sHoType_3)
                     Case "B"
-                        fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(1).sHoType_3)
-                    Case "C"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(2).sHoType_3)
-                    Case "D"
+                    Case "C"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(3).sHoType_3)
-                    Case "E"
+                    Case "D"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(4).sHoType_3)
-                    Case "F"
+                    Case "E"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(5).sHoType_3)
-                    Case "G"
+                    Case "F"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(6).sHoType_3)
-                    Case "H"
+                    Case "G"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(7).sHoType_3)
-                    Case "I"
+                    Case "H"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(8).sHoType_3)
-                    Case "J"
+                    Case "I"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(9).sHoType_3)
-                    Case "K"
+                    Case "J"
                         fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(10).sHoType_3)
+                    Case "K"
+                        fn_nHokyouType = fn_sHoType(mMuhokyou.mHokyouType(11).sHoType_3)
                 End Select
         End Select
 

@@ -472,7 +472,8 @@ Partial Module mdlEGRing
 				nRet = pivoCryptCheckValue(tSerial, tKey, tHeader)
 			End If
 		Catch ex As Exception
-			' DllNotFoundException, EntryPointNotFoundException, BadImageFormatException: refused.
+			' DllNotFoundException, EntryPointNotFoundException, BadImageFormatException, and on Mono
+			' MarshalDirectiveException (it cannot marshal the ByRef String arguments): refused.
 			Return 0
 		End Try
 

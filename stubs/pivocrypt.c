@@ -4,7 +4,8 @@
  *
  * It always refuses: every check returns 0 and pivoCryptMakeKey makes no key (the
  * key argument is left untouched) and returns 0. The program declares the string
- * arguments ByRef, so they arrive as char **; they are not read.
+ * arguments ByRef; Mono does not marshal those (MarshalDirectiveException, which
+ * Check_Login takes as a refusal), so these are not reached from it; they read nothing.
  */
 
 int pivoCryptMakeKey(char **serial, char **key)
