@@ -10,6 +10,7 @@ Public Module TestEnv
         DD750 = CType(DD100.Clone(), Double())
         Array.Reverse(DD750)
         ReDim mMuhokyou.mHokyouType(11)
+        frmRegion.Set_Default()
         get_DBPath()
         Load_Ini()
         Dim buf As New System.Text.StringBuilder
