@@ -411,6 +411,8 @@ Partial Public Class frmMain
         End If
     End Sub
     Private Sub dgvHari_SelectionChanged(sender As Object, e As EventArgs) Handles dgvHari.SelectionChanged
+        ' Mono also raises this while the closed form disposes its grids; there is nothing to show then.
+        If Me.Disposing Then Exit Sub
         For Each Row As System.Windows.Forms.DataGridViewRow In dgvHari.SelectedRows
             nowHari = Row.Index + 1
         Next

@@ -43,6 +43,8 @@ Partial Public Class frmMain
         DD750(15) = 100
 
         ReDim mMuhokyou.mHokyouType(11)
+        mINP.inH.dW2_Tairyoku = 100
+        mINP.inH.dW3_Tawami = 300
 
         ' ログインチェック
         get_DBPath()

@@ -274,7 +274,7 @@ Partial Public Class frmMain
                         dR = 6 * (.naDan - .nsDan + 1)
                         dP = .dTd * 1000 - dR - dTw
 
-                        If dR > dR Then
+                        If dR > dP Then
                             mRCSV.mLine(lRow).mStr(71) = dR
                         Else
                             mRCSV.mLine(lRow).mStr(71) = dP
@@ -331,7 +331,7 @@ Partial Public Class frmMain
                 sWork = sWork & "," & mRCSV.mLine(aline).mStr(i)
             Next
             sWork = Chr(34) & sWork.Replace(",", Chr(34) & "," & Chr(34))
-            sWork = sWork.TrimEnd(Chr(34))
+            sWork = sWork & Chr(34)
             sw.Write(sWork & vbCrLf)
         Next
         sw.Close()

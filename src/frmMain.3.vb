@@ -493,7 +493,8 @@ Partial Public Class frmMain
 
         ' nowHari is 1-based and must lie in 1..nHari. Otherwise the grid indexer throws before
         ' any ring or zone is shown.
-        dgvHari.CurrentCell = dgvHari(0, nowHari - 1)
+        ' Mono raises SelectionChanged (which calls back here) even for the same cell: set it only when it moves.
+        If dgvHari.CurrentCell Is Nothing OrElse dgvHari.CurrentCell.RowIndex <> nowHari - 1 Then dgvHari.CurrentCell = dgvHari(0, nowHari - 1)
 
         ' False clears both side grids. True shows only one of them, by indexKentouType: 0 shows
         ' rings and 1 shows zones. Other values leave both grids as they were.

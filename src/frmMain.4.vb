@@ -361,7 +361,7 @@ Partial Public Class frmMain
             If Load_RINGCSV_csv(ofd.FileName) = 0 Then
                 ' カレントディレクトリの変更
                 Call Set_RingCSV_DocPath(ofd.FileName)
-                mINP.sProject = mDoc.sFileName
+                mINP.sProject = mDoc.sRingCSV_FileName
                 txtProject.Text = mINP.sProject
 
                 nowHari = 1

@@ -117,6 +117,7 @@ Partial Public Class frmMain
         ' Append is False, so an existing file is overwritten from the start. The file is encoded
         ' in Shift-JIS.
         Dim sw As New System.IO.StreamWriter(sCSVFilaname, False, System.Text.Encoding.GetEncoding("shift_jis"))
+        Dim sLoadKAP As String = mKAP.strLoadKAP
 
         '---ヘッダ
         mKAP.strLoadKAP = mKAP.strLoadKAP & "01_リングNo,"
@@ -145,6 +146,8 @@ Partial Public Class frmMain
         mKAP.strLoadKAP = mKAP.strLoadKAP & "egring_kapdata"
         sw.Write(mKAP.strLoadKAP)
         sw.Write(vbCrLf)
+        ' The column names are for this file only; the header read from KAP.csv is kept as it was.
+        mKAP.strLoadKAP = sLoadKAP
 
         '' リング移動判定
         Call Check_IdouJudge()
@@ -366,6 +369,7 @@ Partial Public Class frmMain
     Private Sub WriteKAP_csv(ByVal sCSVFilaname As String)
 
         Dim sw As New System.IO.StreamWriter(sCSVFilaname, False, System.Text.Encoding.GetEncoding("shift_jis"))
+        Dim sLoadKAP As String = mKAP.strLoadKAP
         '---ヘッダ
         mKAP.strLoadKAP = mKAP.strLoadKAP & "01_リングNO,"
         mKAP.strLoadKAP = mKAP.strLoadKAP & "02_梁IDNO,"
@@ -408,6 +412,7 @@ Partial Public Class frmMain
 
         sw.Write(mKAP.strLoadKAP)
         sw.Write(vbCrLf)
+        mKAP.strLoadKAP = sLoadKAP
 
         ' CSVの書き出し
         Dim strText As String
@@ -509,33 +514,33 @@ Partial Public Class frmMain
                 strText = strText & "," & RFw
                 ' 接合部形式
                 Select Case nSetugou
-                    ' The 20 joint types collapse into codes 0 to 5, and the upper/lower splice
-                    ' distinction is dropped: 0–3 give 0, 4–7 give 1, 8–11 give 2, 12–15 give 3,
-                    ' 16–17 give 4, and 18–19 give 5.
+                    ' The 20 joint types collapse into the codes 1 to 6 that Load_KAP_csv reads,
+                    ' and the upper/lower splice distinction is dropped: 0–3 give 1, 4–7 give 2,
+                    ' 8–11 give 3, 12–15 give 4, 16–17 give 5, and 18–19 give 6.
                     Case 0
-                        strText = strText & ",0"             ' 片開先_下継手
+                        strText = strText & ",1"             ' 片開先_下継手
                     Case 1, 2, 3
-                        strText = strText & ",0"                     '' 片開先_上継手
+                        strText = strText & ",1"                     '' 片開先_上継手
                     Case 4
-                        strText = strText & ",1"             ' 下段フラットバー形式2_下継手
+                        strText = strText & ",2"             ' 下段フラットバー形式2_下継手
                     Case 5, 6, 7
-                        strText = strText & ",1"                     '' 下段フラットバー形式2_上継手
+                        strText = strText & ",2"                     '' 下段フラットバー形式2_上継手
                     Case 8
-                        strText = strText & ",2"             ' 中段フラットバー形式2_下継手
+                        strText = strText & ",3"             ' 中段フラットバー形式2_下継手
                     Case 9, 10, 11
-                        strText = strText & ",2"                     '' 中段フラットバー形式2_上継手
+                        strText = strText & ",3"                     '' 中段フラットバー形式2_上継手
                     Case 12
-                        strText = strText & ",3"             ' 上段フラットバー形式2_下継手
+                        strText = strText & ",4"             ' 上段フラットバー形式2_下継手
                     Case 13, 14, 15
-                        strText = strText & ",3"                     '' 上段フラットバー形式2_上継手
+                        strText = strText & ",4"                     '' 上段フラットバー形式2_上継手
                     Case 16
-                        strText = strText & ",4"             ' 下段フラットバー形式1_下継手
+                        strText = strText & ",5"             ' 下段フラットバー形式1_下継手
                     Case 17
-                        strText = strText & ",4"                     '' 下段フラットバー形式1_上継手
+                        strText = strText & ",5"                     '' 下段フラットバー形式1_上継手
                     Case 18
-                        strText = strText & ",5"             ' 上段フラットバー形式1_下継手
+                        strText = strText & ",6"             ' 上段フラットバー形式1_下継手
                     Case 19
-                        strText = strText & ",5"                     '' 上段フラットバー形式1_上継手
+                        strText = strText & ",6"                     '' 上段フラットバー形式1_上継手
                 End Select
 
                 'L（スパン寸法，柱心からの寸法）

@@ -35,7 +35,6 @@ Partial Module mdlEGRing
 
         'ファイルを読み込めなくなるまで繰り返す
 		mKAP.strLoadKAP = ""
-		nHari = 0
 		sKAP = srKAP.ReadLine
         nSo = -2
 		' ReadLine returns Nothing at end of file, which VB treats as equal to "". The loop

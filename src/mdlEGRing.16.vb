@@ -40,8 +40,6 @@ Partial Module mdlEGRing
         Dim retVal As Short = -1
         Dim nMode As Short = -1
 
-        nHari = 0
-
         Dim cOMMA As Char()
         ReDim cOMMA(2)
 
@@ -91,6 +89,8 @@ Partial Module mdlEGRing
                 End If
             ElseIf nMode = 0 Then
                 nMode = 1
+                ' The beam list is replaced only once the header is recognised.
+                nHari = 0
             ElseIf nMode = 1 Then
                 ' Rows with fewer than 80 fields are skipped without notice, so every index used
                 ' below (up to 60) exists.
