@@ -10,6 +10,8 @@ Public Module TestEnv
         DD750 = CType(DD100.Clone(), Double())
         Array.Reverse(DD750)
         ReDim mMuhokyou.mHokyouType(11)
+        mINP.inH.dW2_Tairyoku = 100
+        mINP.inH.dW3_Tawami = 300
         frmRegion.Set_Default()
         get_DBPath()
         Load_Ini()
