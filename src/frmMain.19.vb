@@ -411,6 +411,9 @@ Partial Public Class frmMain
         End If
     End Sub
     Private Sub dgvHari_SelectionChanged(sender As Object, e As EventArgs) Handles dgvHari.SelectionChanged
+        ' Mono also raises this midway through a row change, with no row or both rows selected.
+        ' MultiSelect is off, so only one selected row is a settled selection.
+        If dgvHari.SelectedRows.Count <> 1 Then Exit Sub
         For Each Row As System.Windows.Forms.DataGridViewRow In dgvHari.SelectedRows
             nowHari = Row.Index + 1
         Next

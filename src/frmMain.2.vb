@@ -43,6 +43,8 @@ Partial Public Class frmMain
         DD750(15) = 100
 
         ReDim mMuhokyou.mHokyouType(11)
+        mINP.inH.dW2_Tairyoku = 100
+        mINP.inH.dW3_Tawami = 300
 
         ' ログインチェック
         get_DBPath()
@@ -72,6 +74,12 @@ Partial Public Class frmMain
         Next
 
         Get_DefF()
+        ' A new beam (Hari_Add) starts from mINP.inH: frmInpHari parses all three size labels and
+        ' divides by the span as soon as it opens, so these must not be blank or zero.
+        mINP.inH.sMHariSize = "H-400x200x8x13" : mINP.inH.sMFillet = "13"
+        mINP.inH.sLHariSize = mINP.inH.sMHariSize : mINP.inH.sLFillet = mINP.inH.sMFillet
+        mINP.inH.sRHariSize = mINP.inH.sMHariSize : mINP.inH.sRFillet = mINP.inH.sMFillet
+        mINP.inH.iLS = 8400
 
         ' コマンドライン引数取得
         Dim args() As String

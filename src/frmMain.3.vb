@@ -492,8 +492,9 @@ Partial Public Class frmMain
         Next
 
         ' nowHari is 1-based and must lie in 1..nHari. Otherwise the grid indexer throws before
-        ' any ring or zone is shown.
-        dgvHari.CurrentCell = dgvHari(0, nowHari - 1)
+        ' any ring or zone is shown. Set only when it moves: Mono reselects (SelectionChanged ->
+        ' Show_Hari) even for the cell that is already current.
+        If dgvHari.CurrentCell IsNot dgvHari(0, nowHari - 1) Then dgvHari.CurrentCell = dgvHari(0, nowHari - 1)
 
         ' False clears both side grids. True shows only one of them, by indexKentouType: 0 shows
         ' rings and 1 shows zones. Other values leave both grids as they were.
