@@ -35,7 +35,9 @@ Public Class ExPrintPreviewControl
         Dim k As Double = Math.Sqrt(Math.Sqrt(2))  '2の四乗根
         MyBase.OnMouseWheel(e)
 
-        Dim p As Point = CType(_finfo.GetValue(Me), Point)
+        ' Mono's PrintPreviewControl has neither the field nor the method: there the zoom keeps no
+        ' point under the pointer.
+        Dim p As Point = If(_finfo Is Nothing, Point.Empty, CType(_finfo.GetValue(Me), Point))
         ' Page point under the pointer: offset 100, pointer 50 and zoom 2 give 75; at zoom 2.38
         ' the offset becomes 128, keeping that point under the pointer.
         Dim x As Integer = CInt((p.X + e.X) / Zoom)
@@ -46,13 +48,13 @@ Public Class ExPrintPreviewControl
             If Zoom < 0.03125 Then Zoom = 0.03125
             p.X = CInt(x * Zoom - e.X)
             p.Y = CInt(y * Zoom - e.Y)
-            _minfo.Invoke(Me, New Object() {p})
+            If _minfo IsNot Nothing Then _minfo.Invoke(Me, New Object() {p})
         Else
             Zoom *= k
             If 128 < Zoom Then Zoom = 128
             p.X = CInt(x * Zoom - e.X)
             p.Y = CInt(y * Zoom - e.Y)
-            _minfo.Invoke(Me, New Object() {p})
+            If _minfo IsNot Nothing Then _minfo.Invoke(Me, New Object() {p})
         End If
 
     End Sub

@@ -48,7 +48,7 @@ Partial Class dlgPrintList
         Me.OK_Button.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.OK_Button.Location = New System.Drawing.Point(236, 175)
         Me.OK_Button.Name = "OK_Button"
-        Me.OK_Button.Size = New System.Drawing.Size(99, 21)
+        Me.OK_Button.Size = New System.Drawing.Size(99, 23)
         Me.OK_Button.TabIndex = 3
         Me.OK_Button.Text = "印刷"
         '
@@ -58,7 +58,7 @@ Partial Class dlgPrintList
         Me.Cancel_Button.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.Cancel_Button.Location = New System.Drawing.Point(236, 202)
         Me.Cancel_Button.Name = "Cancel_Button"
-        Me.Cancel_Button.Size = New System.Drawing.Size(99, 21)
+        Me.Cancel_Button.Size = New System.Drawing.Size(99, 23)
         Me.Cancel_Button.TabIndex = 4
         Me.Cancel_Button.Text = "キャンセル"
         '
@@ -217,7 +217,7 @@ Partial Class dlgPrintList
         Me.Preview_Button.Anchor = System.Windows.Forms.AnchorStyles.None
         Me.Preview_Button.Location = New System.Drawing.Point(236, 148)
         Me.Preview_Button.Name = "Preview_Button"
-        Me.Preview_Button.Size = New System.Drawing.Size(99, 21)
+        Me.Preview_Button.Size = New System.Drawing.Size(99, 23)
         Me.Preview_Button.TabIndex = 2
         Me.Preview_Button.Text = "プレビュー"
         '

@@ -20,7 +20,7 @@ Public Class dlgPrintList
                 ' The OK/Cancel answer is ignored, and the dialog stays open either way.
                 MsgBox(sMsg, MsgBoxStyle.Exclamation + MsgBoxStyle.OkCancel, "印刷指定")
             Case Else       ' OK
-                Me.DialogResult = DialogResult.Yes
+                Me.DialogResult = DialogResult.OK
                 Me.Close()
         End Select
 

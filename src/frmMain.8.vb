@@ -105,7 +105,7 @@ Partial Public Class frmMain
 
 
         '-- vMap
-        pImage = Drawing.Image.FromFile(sAppPath & "Include\Z" & mPrin.NowNo & ".emf")
+        pImage = Drawing.Image.FromFile(System.IO.Path.Combine(sAppPath, "Include", "Z" & mPrin.NowNo & ".emf"))
 
         e.Graphics.DrawImage(pImage, New Rectangle(leftMargin + Pmm(10), TopMargin + Pmm(10), Pmm(260), Pmm(195)))
 

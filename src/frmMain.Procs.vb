@@ -199,4 +199,17 @@ Partial Public Class frmMain
         tFormat.Dispose()
     End Sub
 
+    ''' <summary>
+    ''' Mono's preview draws each page on a bitmap of PaperSize and ignores Landscape, which cuts
+    ''' off the right of the landscape pages. For a preview (any controller but the standard one)
+    ''' the page therefore gets the landscape size itself; MarginBounds stay the same.
+    ''' </summary>
+    Private Sub PrintDocument1_QueryPageSettings(sender As Object, e As System.Drawing.Printing.QueryPageSettingsEventArgs) Handles PrintDocument1.QueryPageSettings
+        If e.PageSettings.Landscape AndAlso Not TypeOf PrintDocument1.PrintController Is System.Drawing.Printing.StandardPrintController Then
+            Dim p As System.Drawing.Printing.PaperSize = e.PageSettings.PaperSize
+            e.PageSettings.PaperSize = New System.Drawing.Printing.PaperSize(p.PaperName, p.Height, p.Width)
+            e.PageSettings.Landscape = False
+        End If
+    End Sub
+
 End Class

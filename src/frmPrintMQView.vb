@@ -154,6 +154,8 @@ Public Class frmPrintMQView
 
         ' The message below appears only after Print returns, and the form then closes whichever
         ' button is pressed.
+        ' Mono's preview control left its own print controller in the document.
+        frmMain.PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
         frmMain.PrintDocument1.Print()  ' イベントProc PrintDocum1_PrintPageが起動する
 
         Dim S As String
