@@ -2,14 +2,15 @@ Public Class dlgKankyou
 
     ''' <summary>
     ''' Writes the settings back and returns OK, so that frmMain recalculates every beam. Only
-    ''' nchkKAP, nchkSType and nOptionRingF are written to the .egd (KANKYOU line of Write_EGD), so
-    ''' only a change of one of them marks the document edited, and only while beams exist (as
-    ''' dlgTekiyou does). An invalid pitch is refused and the dialog stays open.
+    ''' nchkKAP, nchkSType, nchkPinHari and nOptionRingF are written to the .egd (KANKYOU line of
+    ''' Write_EGD), so only a change of one of them marks the document edited, and only while beams
+    ''' exist (as dlgTekiyou does). An invalid pitch is refused and the dialog stays open.
     ''' </summary>
     Private Sub OK_Button_Click(sender As System.Object, e As System.EventArgs) Handles OK_Button.Click
         Dim nPitch As Integer
         Dim nKAP As Short
         Dim nSType As Short
+        Dim nPinHari As Short
         Dim nRingF As Short
 
         ' The zone search steps through whole millimetres, so the pitch must be a positive integer.
@@ -22,17 +23,18 @@ Public Class dlgKankyou
 
         nKAP = IIf(chkKAP.Checked, 1, 0)
         nSType = IIf(chkSType.Checked, 1, 0)
+        nPinHari = IIf(chkPinHari.Checked, 1, 0)
         nRingF = cmbRingF.SelectedIndex
 
         If mdlEGRing.nHari > 0 Then
-            If mKankyou.nchkKAP <> nKAP Or mKankyou.nchkSType <> nSType Or mKankyou.nOptionRingF <> nRingF Then
+            If mKankyou.nchkKAP <> nKAP Or mKankyou.nchkSType <> nSType Or mKankyou.nchkPinHari <> nPinHari Or mKankyou.nOptionRingF <> nRingF Then
                 mdlEGRing.mDoc.fEdit = True
             End If
         End If
 
         mKankyou.nchkKAP = nKAP
         mKankyou.nchkSType = nSType
-        mKankyou.nchkPinHari = IIf(chkPinHari.Checked, 1, 0)
+        mKankyou.nchkPinHari = nPinHari
         mKankyou.nchkProviso = IIf(chkProviso.Checked, 1, 0)
         mKankyou.nZonePitch = nPitch
         mKankyou.nOptionRingF = nRingF

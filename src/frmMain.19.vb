@@ -146,7 +146,7 @@ Partial Public Class frmMain
     ''' These are the page and numbering counters the page handler reads. NowNo and NowPageNo start
     ''' at 1, MaxPageNo at 0.
     ''' </summary>
-    Private Sub Print_Def()
+    Friend Sub Print_Def()
         mPrin.NowPrintPage = 0
         mPrin.NowNo = 1
         mPrin.MaxPageNo = 0

@@ -27,10 +27,7 @@ Public Class frmPrintPreview
     ''' counters the page handlers read start again as Print_Def sets them.
     ''' </summary>
     Private Sub pDoc_BeginPrint(sender As Object, e As System.Drawing.Printing.PrintEventArgs) Handles pDoc.BeginPrint
-        mPrin.NowPrintPage = 0
-        mPrin.NowNo = 1
-        mPrin.MaxPageNo = 0
-        mPrin.NowPageNo = 1
+        frmMain.Print_Def()
         nPageCount = 0
     End Sub
 

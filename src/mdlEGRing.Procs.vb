@@ -251,8 +251,6 @@ Partial Module mdlEGRing
 		iLTan = 0
 		iRTan = 0
 		Select Case nSetugou
-			Case 0, 4, 8, 12
-				iLTan = 0 : iRTan = 0
 			Case 1, 5, 10, 13
 				iLTan = 0 : iRTan = 1
 			Case 2, 6, 9, 14
@@ -316,12 +314,6 @@ Partial Module mdlEGRing
 		Return sb.ToString
 	End Function
 
-	Private Function Read_IniNumber(ByVal sSection As String, ByVal sKey As String, ByVal dDefault As Double, ByVal sFile As String) As Double
-		Dim s As String = Trim(Read_IniValue(sSection, sKey, "", sFile))
-		If s = "" Then Return dDefault
-		Return Val(s)
-	End Function
-
 	''' <summary>
 	''' Reads back what Save_ini (frmMain.3.vb) and frmAbout write to EG_Ring2.ini. Missing keys get
 	''' the defaults of a first start ([TEKI]: those of dlgTekiyou's Set_Default).
@@ -362,18 +354,18 @@ Partial Module mdlEGRing
 
 		'Kankyou
 		With mKankyou
-			.nchkKAP = Read_IniNumber("KANKYOU", "chkKAP", 0, sInifileName)
-			.nchkSType = Read_IniNumber("KANKYOU", "chkSTYPE", 1, sInifileName)
-			.nchkPinHari = Read_IniNumber("KANKYOU", "chkPINHARI", 0, sInifileName)
-			.nZonePitch = Read_IniNumber("KANKYOU", "ZONEPITCH", 10, sInifileName)
+			.nchkKAP = GetPrivateProfileDbl("KANKYOU", "chkKAP", 0, sInifileName)
+			.nchkSType = GetPrivateProfileDbl("KANKYOU", "chkSTYPE", 1, sInifileName)
+			.nchkPinHari = GetPrivateProfileDbl("KANKYOU", "chkPINHARI", 0, sInifileName)
+			.nZonePitch = GetPrivateProfileDbl("KANKYOU", "ZONEPITCH", 10, sInifileName)
 			' Check_Zone steps by the pitch, so it must be positive.
 			If .nZonePitch <= 0 Then .nZonePitch = 10
-			.nchkProviso = Read_IniNumber("KANKYOU", "chkVERSION", 1, sInifileName)
+			.nchkProviso = GetPrivateProfileDbl("KANKYOU", "chkVERSION", 1, sInifileName)
 
 			'裏オプション: ON stays on at the next start only with 次回起動時もON (fCONF = 1)
-			.fOptionCON = Read_IniNumber("OPTION", "fCONF", 0, sInifileName)
+			.fOptionCON = GetPrivateProfileDbl("OPTION", "fCONF", 0, sInifileName)
 			If .fOptionCON = 1 Then
-				.nOptionON = Read_IniNumber("OPTION", "nON", 0, sInifileName)
+				.nOptionON = GetPrivateProfileDbl("OPTION", "nON", 0, sInifileName)
 			Else
 				.nOptionON = 0
 			End If
@@ -381,18 +373,18 @@ Partial Module mdlEGRing
 
 		'Print
 		With mPrintList
-			.n_chkHyousi = Read_IniNumber("PRINT", "chkHYOUSI", 1, sInifileName)
-			.n_chkHousin = Read_IniNumber("PRINT", "chkHOUSIN", 1, sInifileName)
-			.n_chkSuuryou = Read_IniNumber("PRINT", "chkSUURYOU", 1, sInifileName)
-			.n_chkKentou = Read_IniNumber("PRINT", "chkKENTOU", 1, sInifileName)
-			.n_chkNGList = Read_IniNumber("PRINT", "chkNGLIST", 1, sInifileName)
-			.n_chkTeian = Read_IniNumber("PRINT", "chkTEIAN", 1, sInifileName)
-			.n_chkKeisan = Read_IniNumber("PRINT", "chkKEISAN", 1, sInifileName)
-			.n_chkDate = Read_IniNumber("PRINT", "chkDATE", 1, sInifileName)
-			.n_chkPageNo = Read_IniNumber("PRINT", "chkPAGENO", 1, sInifileName)
-			.n_chkVersion = Read_IniNumber("PRINT", "chkPROVISO", 1, sInifileName)
-			.n_chkPrintOK = Read_IniNumber("PRINT", "chkPRINTOK", 0, sInifileName)
-			.n_chk100mm = Read_IniNumber("PRINT", "chk100MM", 0, sInifileName)
+			.n_chkHyousi = GetPrivateProfileDbl("PRINT", "chkHYOUSI", 1, sInifileName)
+			.n_chkHousin = GetPrivateProfileDbl("PRINT", "chkHOUSIN", 1, sInifileName)
+			.n_chkSuuryou = GetPrivateProfileDbl("PRINT", "chkSUURYOU", 1, sInifileName)
+			.n_chkKentou = GetPrivateProfileDbl("PRINT", "chkKENTOU", 1, sInifileName)
+			.n_chkNGList = GetPrivateProfileDbl("PRINT", "chkNGLIST", 1, sInifileName)
+			.n_chkTeian = GetPrivateProfileDbl("PRINT", "chkTEIAN", 1, sInifileName)
+			.n_chkKeisan = GetPrivateProfileDbl("PRINT", "chkKEISAN", 1, sInifileName)
+			.n_chkDate = GetPrivateProfileDbl("PRINT", "chkDATE", 1, sInifileName)
+			.n_chkPageNo = GetPrivateProfileDbl("PRINT", "chkPAGENO", 1, sInifileName)
+			.n_chkVersion = GetPrivateProfileDbl("PRINT", "chkPROVISO", 1, sInifileName)
+			.n_chkPrintOK = GetPrivateProfileDbl("PRINT", "chkPRINTOK", 0, sInifileName)
+			.n_chk100mm = GetPrivateProfileDbl("PRINT", "chk100MM", 0, sInifileName)
 		End With
 	End Sub
 
@@ -402,28 +394,28 @@ Partial Module mdlEGRing
 	''' </summary>
 	Public Sub Load_Tekiyou(ByVal sFile As String)
 		With mTeki
-			.nchkFA = Read_IniNumber("TEKI", "chkFA", .nchkFA, sFile)
-			.nchkFB = Read_IniNumber("TEKI", "chkFB", .nchkFB, sFile)
-			.nchkFC = Read_IniNumber("TEKI", "chkFC", .nchkFC, sFile)
-			.nchkFD = Read_IniNumber("TEKI", "chkFD", .nchkFD, sFile)
-			.nindexd100 = Read_IniNumber("TEKI", "idxMind", .nindexd100, sFile)
-			.nindexd750 = Read_IniNumber("TEKI", "idxMaxd", .nindexd750, sFile)
-			.dD_1500 = Read_IniNumber("TEKI", "MAXD", .dD_1500, sFile)
-			.n2D = Read_IniNumber("TEKI", "d_2D", .n2D, sFile)
-			.nD3 = Read_IniNumber("TEKI", "d_D3", .nD3, sFile)
-			.nSoseiN = Read_IniNumber("TEKI", "SOSEIN", .nSoseiN, sFile)
-			.dP_075 = Round_3mm(Read_IniNumber("TEKI", "P", .dP_075, sFile))
-			.dPP_30 = Round_2mm(Read_IniNumber("TEKI", "PP", .dPP_30, sFile))
-			.dSoseiL_01 = Round_3mm(Read_IniNumber("TEKI", "SOSEIL", .dSoseiL_01, sFile))
-			.dSoseiD_2 = Round_3mm(Read_IniNumber("TEKI", "SOSEID", .dSoseiD_2, sFile))
-			.nchkSoseiL = Read_IniNumber("TEKI", "chkSOSEIL", .nchkSoseiL, sFile)
-			.nchkSoseiD = Read_IniNumber("TEKI", "chkSOSEID", .nchkSoseiD, sFile)
-			.nchkG_7D18_D2 = Read_IniNumber("TEKI", "chkG_7D18_D2", .nchkG_7D18_D2, sFile)
-			.nchkB_7D18_D2 = Read_IniNumber("TEKI", "chkB_7D18_D2", .nchkB_7D18_D2, sFile)
-			.dWarimasiMp = Round_2mm(Read_IniNumber("TEKI", "WARIMASIMP", .dWarimasiMp, sFile))
-			.nchkNoMp = Read_IniNumber("TEKI", "chkNOMP", .nchkNoMp, sFile)
-			.nchkNoWeb = Read_IniNumber("TEKI", "chkNOWEB", .nchkNoWeb, sFile)
-			.nchkP075 = Read_IniNumber("TEKI", "chkP075", .nchkP075, sFile)
+			.nchkFA = GetPrivateProfileDbl("TEKI", "chkFA", .nchkFA, sFile)
+			.nchkFB = GetPrivateProfileDbl("TEKI", "chkFB", .nchkFB, sFile)
+			.nchkFC = GetPrivateProfileDbl("TEKI", "chkFC", .nchkFC, sFile)
+			.nchkFD = GetPrivateProfileDbl("TEKI", "chkFD", .nchkFD, sFile)
+			.nindexd100 = GetPrivateProfileDbl("TEKI", "idxMind", .nindexd100, sFile)
+			.nindexd750 = GetPrivateProfileDbl("TEKI", "idxMaxd", .nindexd750, sFile)
+			.dD_1500 = GetPrivateProfileDbl("TEKI", "MAXD", .dD_1500, sFile)
+			.n2D = GetPrivateProfileDbl("TEKI", "d_2D", .n2D, sFile)
+			.nD3 = GetPrivateProfileDbl("TEKI", "d_D3", .nD3, sFile)
+			.nSoseiN = GetPrivateProfileDbl("TEKI", "SOSEIN", .nSoseiN, sFile)
+			.dP_075 = Round_3mm(GetPrivateProfileDbl("TEKI", "P", .dP_075, sFile))
+			.dPP_30 = Round_2mm(GetPrivateProfileDbl("TEKI", "PP", .dPP_30, sFile))
+			.dSoseiL_01 = Round_3mm(GetPrivateProfileDbl("TEKI", "SOSEIL", .dSoseiL_01, sFile))
+			.dSoseiD_2 = Round_3mm(GetPrivateProfileDbl("TEKI", "SOSEID", .dSoseiD_2, sFile))
+			.nchkSoseiL = GetPrivateProfileDbl("TEKI", "chkSOSEIL", .nchkSoseiL, sFile)
+			.nchkSoseiD = GetPrivateProfileDbl("TEKI", "chkSOSEID", .nchkSoseiD, sFile)
+			.nchkG_7D18_D2 = GetPrivateProfileDbl("TEKI", "chkG_7D18_D2", .nchkG_7D18_D2, sFile)
+			.nchkB_7D18_D2 = GetPrivateProfileDbl("TEKI", "chkB_7D18_D2", .nchkB_7D18_D2, sFile)
+			.dWarimasiMp = Round_2mm(GetPrivateProfileDbl("TEKI", "WARIMASIMP", .dWarimasiMp, sFile))
+			.nchkNoMp = GetPrivateProfileDbl("TEKI", "chkNOMP", .nchkNoMp, sFile)
+			.nchkNoWeb = GetPrivateProfileDbl("TEKI", "chkNOWEB", .nchkNoWeb, sFile)
+			.nchkP075 = GetPrivateProfileDbl("TEKI", "chkP075", .nchkP075, sFile)
 
 			' As dlgTekiyou's OK: the sizes come from the DD100/DD750 tables by index.
 			.dd_100 = DD100(.nindexd100)

@@ -1,6 +1,3 @@
-Option Strict On
-Option Explicit On
-
 Namespace My
 
     ' The start of the program: frmMain is the main form (MyType WindowsForms).
