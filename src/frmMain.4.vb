@@ -201,6 +201,11 @@ Partial Public Class frmMain
         nHari = nHari + 1
         ReDim Preserve mHari(nHari)
         mHari(nHari) = mHari(nowHari)
+        ' As in Hari_Copy, the copy gets its own ring array.
+        ReDim Preserve mHari(nHari).mRing(mHari(nowHari).nRing)
+        For j As Short = 1 To mHari(nowHari).nRing
+            Call Copy_mRing(mHari(nHari).mRing(j), mHari(nowHari).mRing(j))
+        Next
 
         nowHari = nHari
         Call Show_Hari(True)

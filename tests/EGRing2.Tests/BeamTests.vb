@@ -289,6 +289,7 @@ Public Class BeamTests
             f.tsmHariCopyM.PerformClick()                         ' 最後尾へ複写
             Assert.Equal({"G1", "G1", "G2", "G1"}, Signs(f))
             Assert.Equal(4S, nowHari)
+            Assert.NotSame(mHari(2).mRing, mHari(4).mRing)
 
             mHari(4).inH.sSign = "G4"
             f.tsmMoveTop.PerformClick()
