@@ -9,6 +9,8 @@ Public Module TestEnv
         DD100 = New Double() {100, 125, 150, 175, 200, 250, 300, 350, 400, 450, 500, 550, 600, 650, 700, 750}
         DD750 = CType(DD100.Clone(), Double())
         Array.Reverse(DD750)
+        ' A fresh start: no no-reinforcement setting left by an earlier test.
+        mMuhokyou = New typeMU
         ReDim mMuhokyou.mHokyouType(11)
         mINP.inH.dW2_Tairyoku = 100
         mINP.inH.dW3_Tawami = 300
