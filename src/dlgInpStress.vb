@@ -8,7 +8,7 @@ Public Class dlgInpStress
     ''' </summary>
     Private Sub OK_Button_Click(sender As System.Object, e As System.EventArgs) Handles OK_Button.Click
         Dim t As TextBox
-        For Each t In New TextBox() {txtMhl, txtQhl, txtMhy1, txtQhy1, txtMhy2, txtQhy2, txtMhp1, txtQhp1, txtMhp2, txtQhp2}
+        For Each t In Boxes()
             If Not IsNumeric(t.Text) Then
                 MsgBox("応力には数値を入力してください。", MsgBoxStyle.Exclamation, "個別応力入力")
                 t.Focus()
@@ -47,29 +47,21 @@ Public Class dlgInpStress
     Private Sub dlgInpStress_VisibleChanged(sender As Object, e As System.EventArgs) Handles Me.VisibleChanged
         If Not Me.Visible Then Exit Sub
         Me.Text = "個別応力入力 - " & iR.sRingNo
+        Dim v() As Double
         If iR.nInpStress = 1 Then
-            txtMhl.Text = Format(iR.inpMhl * 1000, "0.0##")
-            txtQhl.Text = Format(iR.inpQhl * 1000, "0.0##")
-            txtMhy1.Text = Format(iR.inpMhy1 * 1000, "0.0##")
-            txtQhy1.Text = Format(iR.inpQhy1 * 1000, "0.0##")
-            txtMhy2.Text = Format(iR.inpMhy2 * 1000, "0.0##")
-            txtQhy2.Text = Format(iR.inpQhy2 * 1000, "0.0##")
-            txtMhp1.Text = Format(iR.inpMhp1 * 1000, "0.0##")
-            txtQhp1.Text = Format(iR.inpQhp1 * 1000, "0.0##")
-            txtMhp2.Text = Format(iR.inpMhp2 * 1000, "0.0##")
-            txtQhp2.Text = Format(iR.inpQhp2 * 1000, "0.0##")
+            v = {iR.inpMhl, iR.inpQhl, iR.inpMhy1, iR.inpQhy1, iR.inpMhy2, iR.inpQhy2, iR.inpMhp1, iR.inpQhp1, iR.inpMhp2, iR.inpQhp2}
         Else
-            txtMhl.Text = Format(iR.OH_dMhl * 1000, "0.0##")
-            txtQhl.Text = Format(iR.OH_dQhl * 1000, "0.0##")
-            txtMhy1.Text = Format(iR.OH_dMhy1 * 1000, "0.0##")
-            txtQhy1.Text = Format(iR.OH_dQhy1 * 1000, "0.0##")
-            txtMhy2.Text = Format(iR.OH_dMhy2 * 1000, "0.0##")
-            txtQhy2.Text = Format(iR.OH_dQhy2 * 1000, "0.0##")
-            txtMhp1.Text = Format(iR.OH_dMhp1 * 1000, "0.0##")
-            txtQhp1.Text = Format(iR.OH_dQhp1 * 1000, "0.0##")
-            txtMhp2.Text = Format(iR.OH_dMhp2 * 1000, "0.0##")
-            txtQhp2.Text = Format(iR.OH_dQhp2 * 1000, "0.0##")
+            v = {iR.OH_dMhl, iR.OH_dQhl, iR.OH_dMhy1, iR.OH_dQhy1, iR.OH_dMhy2, iR.OH_dQhy2, iR.OH_dMhp1, iR.OH_dQhp1, iR.OH_dMhp2, iR.OH_dQhp2}
         End If
+        Dim t() As TextBox = Boxes()
+        For i As Integer = 0 To t.Length - 1
+            t(i).Text = Format(v(i) * 1000, "0.0##")
+        Next
         txtMhl.Select()
     End Sub
+
+    ' The ten boxes, in the order of the stresses above.
+    Private Function Boxes() As TextBox()
+        Return New TextBox() {txtMhl, txtQhl, txtMhy1, txtQhy1, txtMhy2, txtQhy2, txtMhp1, txtQhp1, txtMhp2, txtQhp2}
+    End Function
 End Class

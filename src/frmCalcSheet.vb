@@ -143,18 +143,10 @@ Public Class frmCalcSheet
 
         If z.nNG = 0 Then
             Add_Row("判定", "可")
-            Select Case z.fDev
-                Case 0
-                    Add_Row("Lh 範囲 [mm]", "[" & Format(Math.Ceiling(CInt(z.dLh1 * 1000)), "#,###") & "～" & Format(Math.Floor(CInt(z.dLh2 * 1000)), "#,###") & "]")
-                Case 1
-                    Add_Row("Lh 範囲 [mm]", "[" & Format(Math.Ceiling(CInt(z.dLh1 * 1000)), "#,###") & "～" & Format(Math.Floor(CInt(z.dLh2 * 1000)), "#,###") & "] [" _
-                            & Format(Math.Ceiling(CInt(z.dLh3 * 1000)), "#,###") & "～" & Format(Math.Floor(CInt(z.dLh4 * 1000)), "#,###") & "]")
-                Case 2
-                    Add_Row("Lh 範囲 [mm]", "[" & Format(Math.Ceiling(CInt(z.dLh1 * 1000)), "#,###") & "～" & Format(Math.Floor(CInt(z.dLh2 * 1000)), "#,###") & "] [" _
-                            & Format(Math.Ceiling(CInt(z.dLh3 * 1000)), "#,###") & "～" & Format(Math.Floor(CInt(z.dLh4 * 1000)), "#,###") & "] [" _
-                            & Format(Math.Ceiling(CInt(z.dLh5 * 1000)), "#,###") & "～" & Format(Math.Floor(CInt(z.dLh6 * 1000)), "#,###") & "]")
-            End Select
-            Add_Row("E 範囲 [mm]", "[" & Format(Math.Ceiling(z.dE1 * 1000), "#,###") & "～" & Format(Math.Floor(z.dE2 * 1000), "#,###") & "]")
+            ' The same text as the zone list (Show_Zone).
+            Dim sLh As String = frmMain.Get_ZoneLh(z)
+            If sLh IsNot Nothing Then Add_Row("Lh 範囲 [mm]", sLh)
+            Add_Row("E 範囲 [mm]", frmMain.Get_ZoneE(z))
         Else
             Add_Row("判定", "不可")
         End If

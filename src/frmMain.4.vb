@@ -36,31 +36,9 @@ Partial Public Class frmMain
 
                         ' fDev 0, 1 and 2 show one, two and three ranges. Any other value leaves
                         ' Cells(1) as it was, which on a reused row is the previous text.
-                        Select Case zz.fDev
-                            Case 0
-                                ' Each bound is scaled by 1000 and shown with thousands
-                                ' separators, e.g. dLh1 = 0.35 and dLh2 = 1.2 give "[350～1,200]".
-                                ' A bound that comes to 0 prints as an empty string under "#,###".
-                                .Cells(1).Value = "[" & Format(Math.Ceiling(CInt(zz.dLh1 * 1000)), "#,###") _
-                                & "～" & Format(Math.Floor(CInt(zz.dLh2 * 1000)), "#,###") & "]"
-
-                            Case 1
-                                .Cells(1).Value = "[" & Format(Math.Ceiling(CInt(zz.dLh1 * 1000)), "#,###") _
-                                & "～" & Format(Math.Floor(CInt(zz.dLh2 * 1000)), "#,###") & "] [" _
-                                & Format(Math.Ceiling(CInt(zz.dLh3 * 1000)), "#,###") _
-                                & "～" & Format(Math.Floor(CInt(zz.dLh4 * 1000)), "#,###") & "]"
-                            Case 2
-                                .Cells(1).Value = "[" & Format(Math.Ceiling(CInt(zz.dLh1 * 1000)), "#,###") _
-                                & "～" & Format(Math.Floor(CInt(zz.dLh2 * 1000)), "#,###") & "] [" _
-                                & Format(Math.Ceiling(CInt(zz.dLh3 * 1000)), "#,###") _
-                                & "～" & Format(Math.Floor(CInt(zz.dLh4 * 1000)), "#,###") & "] [" _
-                                & Format(Math.Ceiling(CInt(zz.dLh5 * 1000)), "#,###") _
-                                & "～" & Format(Math.Floor(CInt(zz.dLh6 * 1000)), "#,###") & "]"
-                        End Select
-                        ' dE1 is rounded up and dE2 down before formatting, so 0.1234～0.5678 shows
-                        ' as "[124～567]".
-                        .Cells(2).Value = "[" & Format(Math.Ceiling(zz.dE1 * 1000), "#,###") _
-                         & "～" & Format(Math.Floor(zz.dE2 * 1000), "#,###") & "]"
+                        Dim sLh As String = Get_ZoneLh(zz)
+                        If sLh IsNot Nothing Then .Cells(1).Value = sLh
+                        .Cells(2).Value = Get_ZoneE(zz)
                     End With
                 End If
             Next
@@ -77,6 +55,45 @@ Partial Public Class frmMain
 
 
     End Sub
+
+    ''' <summary>
+    ''' The Lh ranges of a zone as the zone list and frmCalcSheet show them: one, two or three
+    ''' ranges for fDev 0, 1 and 2, Nothing for any other value.
+    ''' </summary>
+    Friend Shared Function Get_ZoneLh(ByVal zz As typeZ) As String
+        Select Case zz.fDev
+            Case 0
+                ' Each bound is scaled by 1000 and shown with thousands
+                ' separators, e.g. dLh1 = 0.35 and dLh2 = 1.2 give "[350～1,200]".
+                ' A bound that comes to 0 prints as an empty string under "#,###".
+                Return "[" & Format(Math.Ceiling(CInt(zz.dLh1 * 1000)), "#,###") _
+                & "～" & Format(Math.Floor(CInt(zz.dLh2 * 1000)), "#,###") & "]"
+
+            Case 1
+                Return "[" & Format(Math.Ceiling(CInt(zz.dLh1 * 1000)), "#,###") _
+                & "～" & Format(Math.Floor(CInt(zz.dLh2 * 1000)), "#,###") & "] [" _
+                & Format(Math.Ceiling(CInt(zz.dLh3 * 1000)), "#,###") _
+                & "～" & Format(Math.Floor(CInt(zz.dLh4 * 1000)), "#,###") & "]"
+            Case 2
+                Return "[" & Format(Math.Ceiling(CInt(zz.dLh1 * 1000)), "#,###") _
+                & "～" & Format(Math.Floor(CInt(zz.dLh2 * 1000)), "#,###") & "] [" _
+                & Format(Math.Ceiling(CInt(zz.dLh3 * 1000)), "#,###") _
+                & "～" & Format(Math.Floor(CInt(zz.dLh4 * 1000)), "#,###") & "] [" _
+                & Format(Math.Ceiling(CInt(zz.dLh5 * 1000)), "#,###") _
+                & "～" & Format(Math.Floor(CInt(zz.dLh6 * 1000)), "#,###") & "]"
+        End Select
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' The E range of a zone. dE1 is rounded up and dE2 down before formatting, so 0.1234～0.5678
+    ''' shows as "[124～567]".
+    ''' </summary>
+    Friend Shared Function Get_ZoneE(ByVal zz As typeZ) As String
+        Return "[" & Format(Math.Ceiling(zz.dE1 * 1000), "#,###") _
+         & "～" & Format(Math.Floor(zz.dE2 * 1000), "#,###") & "]"
+    End Function
+
     Private Sub tspHari_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs)
     End Sub
 
