@@ -119,8 +119,8 @@ Public Class frmRegion
         mDoc.fEdit = True
 
         ' 再計算と frmMain の表示更新
-        fMain = TryCast(Me.Owner, frmMain)
-        If fMain Is Nothing Then fMain = My.Forms.frmMain
+        ' tsbRegion shows this window with frmMain as its owner.
+        fMain = DirectCast(Me.Owner, frmMain)
         fMain.Cursor = System.Windows.Forms.Cursors.WaitCursor
         Call Calc_AllHari2()
         fMain.Show_Hari(True)
