@@ -46,11 +46,14 @@ Partial Public Class frmMain
         mINP.inH.dW2_Tairyoku = 100
         mINP.inH.dW3_Tawami = 300
         ' A new beam (Hari_Add) starts from mINP.inH: frmInpHari parses all three size labels and
-        ' divides by the span as soon as it opens, so these must not be blank or zero.
+        ' divides by the span as soon as it opens, so these must not be blank or zero; the strengths
+        ' are one that its F combos offer, so a beam checked as it opens is checked with it.
         mINP.inH.sMHariSize = "H-400x200x8x13" : mINP.inH.sMFillet = "13"
         mINP.inH.sLHariSize = mINP.inH.sMHariSize : mINP.inH.sLFillet = mINP.inH.sMFillet
         mINP.inH.sRHariSize = mINP.inH.sMHariSize : mINP.inH.sRFillet = mINP.inH.sMFillet
         mINP.inH.iLS = 8400
+        mINP.inH.MFw = 325 : mINP.inH.LFw = 325 : mINP.inH.RFw = 325
+        mINP.inH.MFf = 325 : mINP.inH.LFf = 325 : mINP.inH.RFf = 325
 
         frmRegion.Set_Default()
 
