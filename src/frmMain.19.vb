@@ -481,6 +481,10 @@ Partial Public Class frmMain
         dlgKiyaku.ShowDialog()
     End Sub
     Private Sub tsmTorisetu_Click(sender As Object, e As EventArgs) Handles tsmTorisetu.Click
+        ' Mono runs a document itself instead of handing it to a viewer; xdg-open hands it on.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            System.Diagnostics.Process.Start("xdg-open", """" & sAppPath & "Manual2.pdf""") : Exit Sub
+        End If
         Dim p As System.Diagnostics.Process = _
 System.Diagnostics.Process.Start(sAppPath & "Manual2.pdf")
     End Sub
