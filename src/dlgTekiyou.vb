@@ -198,6 +198,7 @@ Public Class dlgTekiyou
 
         '常に手前に
         Me.TopMost = True
+        Set_NudAlign(Me)
 
 
         '全てのコントロールにキーダウンイベントを追加

@@ -44,6 +44,7 @@ Partial Public Class frmInpHari
         ' The edit flag is read once at open. OK_Button_Click then runs Comp_H only while it is
         ' still False.
         tfEdit = mDoc.fEdit
+        Set_NudAlign(Me)
 
         With dgvRing
             .Columns(5).ReadOnly = True

@@ -544,4 +544,14 @@ Partial Module mdlEGRing
 	End Sub
 #End Region
 
+	' Mono draws the text of a right-aligned NumericUpDown under its spin buttons: on Unix the
+	' NumericUpDowns of the form show their values left-aligned. Windows keeps the designer's.
+	Public Sub Set_NudAlign(ByVal c As Control)
+		If Environment.OSVersion.Platform <> PlatformID.Unix Then Exit Sub
+		For Each x As Control In c.Controls
+			If TypeOf x Is NumericUpDown Then CType(x, NumericUpDown).TextAlign = HorizontalAlignment.Left
+			Set_NudAlign(x)
+		Next
+	End Sub
+
 End Module
