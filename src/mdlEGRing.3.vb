@@ -394,6 +394,8 @@ Partial Module mdlEGRing
     '>>>20110929
     Public Sub Get_HariSize(ByVal n As Short, ByVal inHariSize As String)
         Dim A() As String, B() As String
+        ' A blank end size (a KAP csv without one) means no separate beam there: the main size.
+        If inHariSize = "" Then inHariSize = iH.inH.sMHariSize
         B = inHariSize.Split("-"c)
         ' Throws if the text has no "-" or fewer than four "x" fields. Val turns a non-numeric
         ' field into 0.
