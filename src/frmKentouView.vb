@@ -233,7 +233,7 @@ Public Class frmKentouView
         ' the standard one, then give the preview its own back.
         Dim pcPreview As System.Drawing.Printing.PrintController = prt.PrintController
         prt.PrintController = New System.Drawing.Printing.StandardPrintController
-        prt.Print()
+        PagePrintController.Print_Pages(prt)
         prt.PrintController = pcPreview
 
         prt = Nothing

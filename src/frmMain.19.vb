@@ -132,7 +132,7 @@ Partial Public Class frmMain
             PrintDocument1.DocumentName = mINP.sProject
             Select Case sPrint_Type
                 Case "PRINT"
-                    PrintDocument1.Print()
+                    PagePrintController.Print_Pages(PrintDocument1)
                     sTmp = "印刷が終了しました。"
                     MsgBox(sTmp, MsgBoxStyle.OkCancel Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "印刷")
                 Case "PREVIEW"

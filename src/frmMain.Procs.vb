@@ -201,8 +201,9 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Mono's preview draws each page on a bitmap of PaperSize and ignores Landscape, which cuts
-    ''' off the right of the landscape pages. For a preview (any controller but the standard one)
-    ''' the page therefore gets the landscape size itself; MarginBounds stay the same.
+    ''' off the right of the landscape pages. For a preview, or the pages PagePrintController draws
+    ''' (any controller but the standard one), the page therefore gets the landscape size itself;
+    ''' MarginBounds stay the same.
     ''' </summary>
     Private Sub PrintDocument1_QueryPageSettings(sender As Object, e As System.Drawing.Printing.QueryPageSettingsEventArgs) Handles PrintDocument1.QueryPageSettings
         If e.PageSettings.Landscape AndAlso Not TypeOf PrintDocument1.PrintController Is System.Drawing.Printing.StandardPrintController Then

@@ -156,7 +156,7 @@ Public Class frmPrintMQView
         ' button is pressed.
         ' Mono's preview control left its own print controller in the document.
         frmMain.PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
-        frmMain.PrintDocument1.Print()  ' イベントProc PrintDocum1_PrintPageが起動する
+        PagePrintController.Print_Pages(frmMain.PrintDocument1)  ' イベントProc PrintDocum1_PrintPageが起動する
 
         Dim S As String
         S = "印刷が終了しました。"

@@ -95,7 +95,7 @@ Public Class frmPrintPreview
     Private Sub tsbPrint_Click(sender As System.Object, e As System.EventArgs) Handles tsbPrint.Click
         Cursor.Current = Cursors.WaitCursor
         pDoc.PrintController = New System.Drawing.Printing.StandardPrintController
-        pDoc.Print()
+        PagePrintController.Print_Pages(pDoc)
         Cursor.Current = Cursors.Default
         MsgBox("印刷が終了しました。", MsgBoxStyle.Information, "印刷")
         Me.Close()
