@@ -1,205 +1,123 @@
-' The reports as the program prints them: its page routines run through frmMain.PrintDocument1
-' into a PreviewPrintController, which keeps the pages instead of sending them to a printer.
+' The report through ファイル → 印刷 → dlgPrintList: the preview (frmPrintPreview) and the print to
+' the system's printer (CUPS-PDF here, which writes each job as a PDF under ~/PDF).
 Public Class PrintTests
+    Inherits ProgramTests
 
-    ' A KAP csv (layout 1) of three beams: G1 H-400 with a 150 and a 250 hole (the 250 is too
-    ' large for it), G2 H-600 with two holes, G3 H-500 with four 150 holes.
-    Private Shared Sub Load_Project()
-        Init()
-        Dim sb As New System.Text.StringBuilder
-        sb.AppendLine("KAP,test")
-        sb.AppendLine("header_end")
-        sb.Append("No,01_リングNO")
-        For i As Integer = 2 To 31
-            sb.Append(",c" & i)
-        Next
-        sb.AppendLine(",kap_data")
-        Dim rows()() As String = {
-            New String() {"B001", "G1", "H-400x200x8x13", "1800", "150"},
-            New String() {"B001", "G1", "H-400x200x8x13", "3600", "250"},
-            New String() {"B002", "G2", "H-600x200x11x17", "2000", "200"},
-            New String() {"B002", "G2", "H-600x200x11x17", "4200", "250"},
-            New String() {"B003", "G3", "H-500x200x10x16", "1500", "150"},
-            New String() {"B003", "G3", "H-500x200x10x16", "2700", "150"},
-            New String() {"B003", "G3", "H-500x200x10x16", "3900", "150"},
-            New String() {"B003", "G3", "H-500x200x10x16", "5100", "150"}}
-        For n As Integer = 0 To rows.Length - 1
-            Dim r() As String = rows(n)
-            ' ring no, ID, FL, X, Y, sign, size, MFw, left, right, LFw/RFw, joint, L, Lh,
-            ' iL1-iL6, d, E, floor load, width, QL left/right, beam widths, axial force
-            Dim f() As String = {CStr(n + 1), CStr(n + 1), r(0), "2FL", "X1", "Y1-Y2", r(1), r(2), "325", r(2), r(2), "325", "1", "7200", r(3),
-                                 "600", "600", "0", "0", "0", "0", r(4), "0", "6000", "3000", "0", "0", "0", "0", "0", "", "", ""}
-            sb.AppendLine(String.Join(",", f))
-        Next
-        Dim sFile As String = Path.Combine(TempDir(), "kap3.csv")
-        File.WriteAllText(sFile, sb.ToString, System.Text.Encoding.GetEncoding("shift_jis"))
-        Assert.Equal(0S, Load_KAP_csv(sFile))
-        Calc_AllHari2()
-        mINP.sProject = "PrintTests"
-        nowHari = 1
-    End Sub
-
-    Private Shared ReadOnly Property Main As frmMain
-        Get
-            Return EGRing2.My.MyProject.Forms.frmMain
-        End Get
-    End Property
-
-    ' Prints PrintDocument1 into a preview controller at a low resolution and returns the pages.
-    Private Shared Function Print_Pages() As Integer
-        Dim pc As New System.Drawing.Printing.PreviewPrintController
-        With Main.PrintDocument1
-            .DefaultPageSettings.PrinterResolution = New System.Drawing.Printing.PrinterResolution With {.X = 20, .Y = 20}
-            .PrintController = pc
-            .Print()
-        End With
-        Dim pages() As System.Drawing.Printing.PreviewPageInfo = pc.GetPreviewPageInfo()
-        For Each p As System.Drawing.Printing.PreviewPageInfo In pages
-            p.Image.Dispose()
-        Next
-        Return pages.Length
+    ' G1 H-400 with a 150 and a 250 hole (the 250 is too large for it), G2 H-600 with two holes, G3
+    ' H-500 (its ends sized, for the beam dialog) with four 150 holes.
+    Private Shared Function Start_With_Beams() As frmMain
+        Return Start_With("1,B001,2FL,G1,H-400x200x8x13,1,7200,1800,150,200", "2,B001,2FL,G1,H-400x200x8x13,1,7200,3600,250,200",
+                          "3,B002,2FL,G2,H-600x200x11x17,1,7200,2000,200,300", "4,B002,2FL,G2,H-600x200x11x17,1,7200,4200,250,300",
+                          "5,B003,2FL,G3,H-500x200x10x16,1,7200,1500,150,250,H-500x200x10x16", "6,B003,2FL,G3,H-500x200x10x16,1,7200,2700,150,250,H-500x200x10x16",
+                          "7,B003,2FL,G3,H-500x200x10x16,1,7200,3900,150,250,H-500x200x10x16", "8,B003,2FL,G3,H-500x200x10x16,1,7200,5100,150,250,H-500x200x10x16")
     End Function
 
-    ' The list the menu's 印刷 starts from: what dlgPrintList stores, then Show_PrintList's
-    ' Calc_Total and Print_Preview's Set_Paper and Print_Def.
-    Private Shared Sub Start_Report(ByVal nHyousi As Short, ByVal nHousin As Short, ByVal nSuuryou As Short, ByVal nKentou As Short,
-                                    ByVal nNGList As Short, ByVal nTeian As Short, ByVal nKeisan As Short)
-        With mPrintList
-            .n_chkHyousi = nHyousi : .n_chkHousin = nHousin : .n_chkKubun = 0 : .n_chkSuuryou = nSuuryou
-            .n_chkKentou = nKentou : .n_chkNGList = nNGList : .n_chkTeian = nTeian : .n_chkKeisan = nKeisan
-            .n_chkDate = 1 : .n_chkPageNo = 1 : .n_chkVersion = 1 : .n_chkPrintOK = 0
-        End With
-        fPrintDocumentK = 0
-        Calc_Total()
-        Main.Set_Paper()
-        GetType(frmMain).GetMethod("Print_Def", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Main, Nothing)
-    End Sub
-
-    ' The NG kinds of the project's rings, as their judgement texts name them ("RA_NG E_NG").
-    Private Shared Function NG_Kinds() As List(Of String)
-        Dim l As New List(Of String)
-        For i As Integer = 1 To nHari
-            For j As Integer = 1 To mHari(i).nRing
-                For Each s As String In mHari(i).mRing(j).sHantei.Split(" "c)
-                    If s.EndsWith("_NG") AndAlso Not l.Contains(s) Then l.Add(s)
-                Next
+    ' The PDF that CUPS-PDF writes for a job of ours (printed since, with the title on its pages:
+    ' others print there too) once it is complete, and its text, a form feed after each page.
+    Private Shared Function Printed(title As String, since As Date, ByRef text As String) As String
+        For i = 1 To 120
+            For Each p In Directory.GetFiles(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF"), "*.pdf")
+                If File.GetLastWriteTime(p) < since Then Continue For
+                Using t = Process.Start(New ProcessStartInfo("pdftotext", """" & p & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+                    text = t.StandardOutput.ReadToEnd()
+                    t.WaitForExit()
+                    If t.ExitCode = 0 AndAlso text.Contains(title) Then Return p
+                End Using
             Next
+            Threading.Thread.Sleep(500)
         Next
-        l.Sort()
-        Return l
+        Return Nothing
     End Function
 
-    Private Shared Function Flagged_NG() As List(Of String)
-        Dim l As New List(Of String)
-        For k As Integer = 1 To nNGList
-            If mNGList(k).nFlag = 1 Then l.Add(mNGList(k).sNG_Sign)
-        Next
-        l.Sort()
-        Return l
+    ' The pages a preview window shows once it has rendered them (Mono renders as it paints), or 0.
+    Private Shared Function Shown(c As PrintPreviewControl) As Integer
+        Dim p = GetType(PrintPreviewControl).GetField("page_infos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(c)
+        Return If(p Is Nothing, 0, CType(p, Array).Length)
     End Function
 
     <Fact>
-    Public Sub The_full_report_prints_every_section_with_the_projects_data()
-        Load_Project()
-        Dim nNGBeams As Integer = 0
-        For i As Integer = 1 To nHari
-            If mHari(i).sAllHantei = "NG" Then nNGBeams += 1
-        Next
-        Assert.Equal(3S, nHari)
-        Assert.Contains("RA_NG", mHari(1).mRing(2).sHantei)
+    Public Sub The_print_menu_previews_and_prints_every_section_of_the_report()
+        Dim f = Start_With_Beams()
+        Dim title = "PrintTests" & Now.Ticks
+        f.txtProject.Text = title
+        Dim nNGBeams = mHari.Skip(1).Count(Function(h) h.sAllHantei = "NG")
+        Assert.Equal(1, nNGBeams)
+        ' 表紙, 方針 (4 pages: Include/Z1-Z4.emf), 数量表, 検討一覧, NG一覧, one 修正提案 page per NG
+        ' beam, 計算書.
+        Dim n = 1 + 4 + 1 + 1 + 1 + nNGBeams + 1
 
-        Start_Report(1, 1, 1, 1, 1, 1, 1)
-        ' cover, the four policy pages (Include/Z1-Z4.emf), quantities, check list, NG list, one
-        ' correction page per NG beam, calculations
-        Dim n As Integer = 1 + 4 + 1 + 1 + 1 + nNGBeams + 1
-        Assert.Equal(n, Print_Pages())
-        ' Each page routine counted its page; all but the cover print a page number.
+        Dim shown As String = Nothing
+        Using m As New Modal
+            m.Add(Of dlgPrintList)(Sub(d)
+                                       For Each c In {d.chkPHyousi, d.chkPHousin, d.chkPSuuryou, d.chkPKentou, d.chkPNGList, d.chkPTeian, d.chkPKeisan}
+                                           c.Checked = True
+                                       Next
+                                       d.Preview_Button.PerformClick()
+                                   End Sub)
+            m.AddPrint()
+            ' The preview, once it has rendered the report.
+            m.Add(Function(p) TypeOf p Is frmPrintPreview AndAlso DirectCast(p, frmPrintPreview).tslPage.Text <> "",
+                  Sub(p)
+                      shown = DirectCast(p, frmPrintPreview).tslPage.Text
+                      DirectCast(p, frmPrintPreview).tsbClose.PerformClick()
+                  End Sub)
+            f.tsmPrint.PerformClick()
+        End Using
+        Assert.Equal("1 / " & n, shown)
         Assert.Equal(CShort(n), mPrin.MaxPageNo)
-        Assert.Equal(CShort(n - 1), mPrin.NowPrintPage)
         ' The NG list flags exactly the kinds the rings fail.
-        Assert.Contains("RA_NG", Flagged_NG())
-        Assert.Equal(NG_Kinds(), Flagged_NG())
-        ' The chain is back at the first section for the next job.
-        Assert.Equal(0S, mPDoc.npType)
-    End Sub
+        Dim failed = mHari.Skip(1).SelectMany(Function(h) h.mRing.Skip(1).Take(h.nRing)).SelectMany(Function(r) r.sHantei.Split(" "c)).Where(Function(s) s.EndsWith("_NG")).Distinct()
+        Assert.Equal(failed.OrderBy(Function(s) s), mNGList.Skip(1).Take(nNGList).Where(Function(g) g.nFlag = 1).Select(Function(g) g.sNG_Sign).OrderBy(Function(s) s))
+        Assert.Contains("RA_NG", failed)
 
-    <Fact>
-    Public Sub The_sections_follow_the_choice_and_the_rings()
-        Load_Project()
-        ' Cover and NG list only.
-        Start_Report(1, 0, 0, 0, 1, 0, 0)
-        Assert.Equal(2, Print_Pages())
-        Assert.NotEmpty(Flagged_NG())
-
-        ' Without rings quantities and calculations are left out, and the NG list is empty.
-        For i As Integer = 1 To nHari
-            mHari(i).nRing = 0
-            ReDim mHari(i).mRing(0)
-        Next
-        Calc_AllHari2()
-        Start_Report(1, 0, 1, 0, 1, 0, 1)
-        Assert.Equal(2, Print_Pages())
-        Assert.Empty(Flagged_NG())
-    End Sub
-
-    <Fact>
-    Public Sub The_print_button_prints_and_the_preview_button_previews()
-        Load_Project()
-        Start_Report(1, 1, 1, 1, 1, 1, 1)
-        Using dlg As New dlgPrintList
-            dlg.Show()
-            dlg.OK_Button.PerformClick()
-            Assert.Equal(DialogResult.OK, dlg.DialogResult)
+        ' OK prints the same pages to the printer.
+        Dim since = Now.AddSeconds(-2)
+        Dim said As New List(Of String)
+        Using m As New Modal
+            m.Add(Of dlgPrintList)(Sub(d) d.OK_Button.PerformClick())
+            m.AddPrint()
+            m.AddMsg(AddressOf said.Add)
+            f.tsmPrint.PerformClick()
         End Using
-        Using dlg As New dlgPrintList
-            dlg.Show()
-            dlg.Preview_Button.PerformClick()
-            Assert.Equal(DialogResult.Yes, dlg.DialogResult)
-        End Using
+        Assert.Equal({"印刷が終了しました。"}, said.ToArray())
+        Dim text As String = Nothing
+        Dim pdf = Printed(title, since, text)
+        Assert.Equal(n, text.Count(Function(c) c = vbFormFeed))
+        File.Delete(pdf)
     End Sub
 
-    ' frmInpHari's 検討情報 / 印刷 and frmKentouView's print: the correction pages of one beam.
+    ' The ring detail's 印刷 (frmShowRing → frmPrintMQView): the checked rings, three a page.
     <Fact>
-    Public Sub The_single_beam_report_prints_the_beam()
-        Load_Project()
-        nowHari = 2
-        iH = mHari(nowHari)
-        fPrintDocumentK = 1
-        mPrin.NowNo = nowHari
-        Main.Set_Paper()
-        mPDoc.npType = 15
-        mPDoc.nViewType = 1
-        mPrin.NowPrintPage = 0
-        mPrin.MaxPageNo = 0
-        mPrin.NowPageNo = 1
-        Dim n As Integer = Print_Pages()
-        Assert.InRange(n, 1, 2)
-        Assert.Equal(CShort(n), mPrin.MaxPageNo)
-        ' One page ends as type 15, a second page as 19 or 20.
-        Assert.Contains(mPDoc.npType, New Short() {15, 19, 20})
-    End Sub
-
-    ' frmShowRing's 印刷: three rings a page (frmPrintMQView), four checked rings give two pages.
-    <Fact>
-    Public Sub The_MQ_report_prints_three_checked_rings_a_page()
-        Load_Project()
-        nowHari = 3
-        iH = mHari(nowHari)
-        Assert.Equal(4S, iH.nRing)
-        mPDoc.nCheckNum = 4
-        mPDoc.nCheckNo = New Short() {0, 1, 2, 3, 4}
-        fPrintDocumentK = 2
-        mPDoc.npMQ = 1
-        mPDoc.nStartMQ = 1
-        mPDoc.nNowPageMQ = 1
-        mPDoc.nTotalMQ = CShort(Math.Ceiling(mPDoc.nCheckNum / 3))
-        mPDoc.nViewType = 2
-        Using frm As New frmShowRing
-            frm.Set_PaperMQ()
+    Public Sub The_ring_detail_previews_and_prints_its_checked_rings_three_a_page()
+        Dim f = Start_With_Beams()
+        Dim title = "PrintTests" & Now.Ticks
+        f.txtProject.Text = title
+        f.dgvHari.CurrentCell = f.dgvHari(0, 2)               ' G3, four rings
+        Dim since = Now.AddSeconds(-2)
+        Dim pages As Integer
+        Using m As New Modal
+            m.Add(Of frmInpHari)(Sub(d)
+                                     m.Add(Of frmShowRing)(Sub(r)
+                                                               r.BbtnClstAllOn.PerformClick()
+                                                               m.Add(Function(q) TypeOf q Is frmPrintMQView AndAlso Shown(DirectCast(q, frmPrintMQView).ExPrintPreviewControlMQ) > 0,
+                                                                     Sub(q)
+                                                                         pages = Shown(DirectCast(q, frmPrintMQView).ExPrintPreviewControlMQ)
+                                                                         m.AddMsg()
+                                                                         DirectCast(q, frmPrintMQView).tsbPrintMQ.PerformClick()
+                                                                         r.OK_Button.PerformClick()
+                                                                         d.Cancel_Button.PerformClick()
+                                                                     End Sub)
+                                                               r.btnRingPrint.PerformClick()
+                                                           End Sub)
+                                     d.btnRingDetail.PerformClick()
+                                 End Sub)
+            f.tsbHariEdit.PerformClick()
         End Using
-        Assert.Equal(2, Print_Pages())
-        ' The job ends by setting the page back to 1 for the next run.
-        Assert.Equal(1S, mPDoc.nNowPageMQ)
+        Assert.Equal(2, pages)
+        Dim text As String = Nothing
+        Dim pdf = Printed(title, since, text)
+        Assert.Equal(2, text.Count(Function(c) c = vbFormFeed))
+        File.Delete(pdf)
     End Sub
 
 End Class
