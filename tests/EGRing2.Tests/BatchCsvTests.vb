@@ -93,6 +93,21 @@ Public Class BatchCsvTests
             Assert.Equal(source(h).mRing.Skip(1).Select(Function(r) r.sRingNo & r.Lh & r.d & r.E & r.sHantei),
                          mHari(h).mRing.Skip(1).Select(Function(r) r.sRingNo & r.Lh & r.d & r.E & r.sHantei))
         Next
+
+        ' A beam without end sizes opens in the beam dialog and is checked with its main size there.
+        f.dgvHari.CurrentCell = f.dgvHari(0, 1)
+        Using m As New Modal
+            m.Add(Of frmInpHari)(Sub(b)
+                                     b.btnConsider.PerformClick()
+                                     b.OK_Button.PerformClick()
+                                 End Sub)
+            f.tsbHariEdit.PerformClick()
+        End Using
+        With mHari(2)
+            Assert.Equal({"H-600x200x11x17", "", ""}, {.inH.sMHariSize, .inH.sLHariSize, .inH.sRHariSize})
+            Assert.Equal({0.6, 0.6, 0.6, 0.011, 0.011}, {.D, .LD, .RD, .Ltw, .Rtw})
+            Assert.Equal({"R2", "200N", "OK"}, {.mRing(1).sRingNo, .mRing(1).sDSizeNSF, .mRing(1).sHantei})
+        End With
     End Sub
 
     ' リング補強CSV判定付加: the ring csv read, checked and written beside it with its result columns.

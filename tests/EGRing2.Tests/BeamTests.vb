@@ -16,9 +16,9 @@ Public Class BeamTests
                            End Sub)
     End Sub
 
-    ' 梁の追加 from the 編集 menu: sign, centre section through 選択 (dlgSizeH), Fw, the rings as a
-    ' user enters them (リング追加, then No., 孔径 and Lh' typed into the new row), 検討, OK. The
-    ' scope dialog comes first for the first beam.
+    ' 梁の追加 from the 編集 menu: sign, centre section through 選択 (dlgSizeH) and Fw (unless no
+    ' series: the new beam's own), the rings as a user enters them (リング追加, then No., 孔径 and
+    ' Lh' typed into the new row), 検討, OK. The scope dialog comes first for the first beam.
     Private Shared Sub Add_Beam(f As frmMain, sign As String, tab As Integer, series As String, item As String,
                                 fw As String, rings As String()())
         Using m As New Modal
@@ -26,9 +26,11 @@ Public Class BeamTests
             m.Add(Of frmInpHari)(Sub(d)
                                      d.txtFL.Text = "3"
                                      d.txtSign.Text = sign
-                                     Pick_Size(m, tab, series, item)
-                                     d.btnSelM.PerformClick()
-                                     d.cmbMFw.SelectedItem = fw
+                                     If series IsNot Nothing Then
+                                         Pick_Size(m, tab, series, item)
+                                         d.btnSelM.PerformClick()
+                                         d.cmbMFw.SelectedItem = fw
+                                     End If
                                      For Each r In rings
                                          d.btnAddRing.PerformClick()
                                          With d.dgvRing.Rows(d.dgvRing.RowCount - 1)
@@ -45,7 +47,7 @@ Public Class BeamTests
     End Sub
 
     Private Shared Sub Add_Two_Beams(f As frmMain)
-        Add_Beam(f, "G1", 2, "H-400×200", "400x200x8x13|13", "325", {({"R1", "150", "1500"}), ({"R2", "200", "3000"})})
+        Add_Beam(f, "G1", 0, Nothing, Nothing, Nothing, {({"R1", "150", "1500"}), ({"R2", "200", "3000"})})
         Add_Beam(f, "G2", 1, "外法H-600×200", "600x200x12x19", "355", {({"R3", "150", "2000"}), ({"R4", "200", "4000"})})
     End Sub
 
@@ -99,14 +101,15 @@ Public Class BeamTests
     Public Sub Beams_entered_in_the_beam_dialog_get_their_verdicts_in_the_list_the_results_and_the_capacity_sheet()
         Dim f = Start()
         Add_Two_Beams(f)
-        ' 400x200x8x13 (JIS, fillet 13), 8400 span, both ends fixed to columns (code 0). The 150
-        ' ring fits; the 200 ring's outer 350 + 2 x 13 exceeds the clear web 374 (RA_NG) and its
-        ' edge at E 200 - 175 - 13 = 12 lies in the 13 flange (E_NG).
+        ' A new beam as it opens: 400x200x8x13 (JIS, fillet 13), Fw 325, 8400 span, both ends fixed
+        ' to columns (code 0). The 150 ring fits; the 200 ring's outer 350 + 2 x 13 exceeds the clear
+        ' web 374 (RA_NG) and its edge at E 200 - 175 - 13 = 12 lies in the 13 flange (E_NG).
         With mHari(1)
             Assert.Equal({"H-400x200x8x13", "13", "剛[柱]-剛[柱]", "W3"}, {.inH.sMHariSize, .inH.sMFillet, .inH.sSetugou, .inH.sYouin})
             Assert.Equal(325.0, .inH.MFw)
             Assert.Equal(8.4, .iL0)
             Assert.Equal(87.82, .w)
+            Assert.Equal(89.11, .inH.dW2, 2)
             Assert.Equal({"R1", "150N", "OK"}, {.mRing(1).sRingNo, .mRing(1).sDSizeNSF, .mRing(1).sHantei})
             Assert.Equal({"R2", "200N", "RA_NG E_NG"}, {.mRing(2).sRingNo, .mRing(2).sDSizeNSF, .mRing(2).sHantei})
             Assert.Equal("NG", .sAllHantei)
@@ -118,10 +121,13 @@ Public Class BeamTests
             Assert.Equal(219.4, .w)
             Assert.Equal("OK", .sAllHantei)
         End With
-        ' The list shows both beams; the ring grid those of the selected (last added) one.
-        Assert.Equal({"G1", "G2"}, Column(f.dgvHari, 2))
+        ' A 450 hole in a deep beam: ring 450N, judged by the rules.
+        Add_Beam(f, "G3", 2, "H-900×300", "900x300x16x28|18", "325", {({"R5", "450", "3000"})})
+        Assert.Equal({"R5", "450N", "OK"}, {mHari(3).mRing(1).sRingNo, mHari(3).mRing(1).sDSizeNSF, mHari(3).mRing(1).sHantei})
+        ' The list shows the beams; the ring grid those of the selected (last added) one.
+        Assert.Equal({"G1", "G2", "G3"}, Column(f.dgvHari, 2))
         Assert.Equal("87.82", CStr(f.dgvHari.Rows(0).Cells(7).Value))
-        Assert.Equal({"R3", "R4"}, Column(f.dgvHRing, 0))
+        Assert.Equal({"R5"}, Column(f.dgvHRing, 0))
 
         ' 結果一覧: every ring with its verdict.
         Dim results As New List(Of String)
@@ -137,7 +143,7 @@ Public Class BeamTests
                                End Sub)
             f.tsmKekka.PerformClick()
         End Using
-        Assert.Equal({"R1 OK", "R2 NG", "R3 OK", "R4 OK"}, results.ToArray())
+        Assert.Equal({"R1 OK", "R2 NG", "R3 OK", "R4 OK", "R5 OK"}, results.ToArray())
 
         ' 容量計算書 of G1 shows the first zone the zone list shows.
         f.dgvHari.CurrentCell = f.dgvHari(0, 0)

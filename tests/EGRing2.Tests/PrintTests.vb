@@ -4,49 +4,71 @@ Public Class PrintTests
     Inherits ProgramTests
 
     ' G1 H-400 with a 150 and a 250 hole (the 250 is too large for it), G2 H-600 with two holes, G3
-    ' H-500 (its ends sized, for the beam dialog) with four 150 holes.
+    ' H-500 with four 150 holes.
     Private Shared Function Start_With_Beams() As frmMain
         Return Start_With("1,B001,2FL,G1,H-400x200x8x13,1,7200,1800,150,200", "2,B001,2FL,G1,H-400x200x8x13,1,7200,3600,250,200",
                           "3,B002,2FL,G2,H-600x200x11x17,1,7200,2000,200,300", "4,B002,2FL,G2,H-600x200x11x17,1,7200,4200,250,300",
-                          "5,B003,2FL,G3,H-500x200x10x16,1,7200,1500,150,250,H-500x200x10x16", "6,B003,2FL,G3,H-500x200x10x16,1,7200,2700,150,250,H-500x200x10x16",
-                          "7,B003,2FL,G3,H-500x200x10x16,1,7200,3900,150,250,H-500x200x10x16", "8,B003,2FL,G3,H-500x200x10x16,1,7200,5100,150,250,H-500x200x10x16")
+                          "5,B003,2FL,G3,H-500x200x10x16,1,7200,1500,150,250", "6,B003,2FL,G3,H-500x200x10x16,1,7200,2700,150,250",
+                          "7,B003,2FL,G3,H-500x200x10x16,1,7200,3900,150,250", "8,B003,2FL,G3,H-500x200x10x16,1,7200,5100,150,250")
     End Function
 
-    ' The PDF that CUPS-PDF writes for a job of ours (printed since, with the title on its pages:
-    ' others print there too) once it is complete, and its text, a form feed after each page.
-    Private Shared Function Printed(title As String, since As Date, ByRef text As String) As String
+    ' The pages a preview control shows once it has rendered them (Mono renders as it paints).
+    Private Shared Function Shown(c As PrintPreviewControl) As Drawing.Bitmap()
+        Dim p = CType(GetType(PrintPreviewControl).GetField("page_infos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(c), Drawing.Printing.PreviewPageInfo())
+        Return If(p, {}).Select(Function(i) New Drawing.Bitmap(i.Image)).ToArray()
+    End Function
+
+    ' The PDF that CUPS-PDF writes for the job printed since (the newest one, once it is complete)
+    ' has the preview's pages: as many, each of its shape, drawn to its edges. The PDF is deleted.
+    Private Shared Sub Printed_As(preview As Drawing.Bitmap(), since As Date)
+        Dim d = TempDir()
         For i = 1 To 120
-            For Each p In Directory.GetFiles(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF"), "*.pdf")
-                If File.GetLastWriteTime(p) < since Then Continue For
-                Using t = Process.Start(New ProcessStartInfo("pdftotext", """" & p & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
-                    text = t.StandardOutput.ReadToEnd()
-                    t.WaitForExit()
-                    If t.ExitCode = 0 AndAlso text.Contains(title) Then Return p
-                End Using
-            Next
+            Dim p = New DirectoryInfo(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")).GetFiles("*.pdf") _
+                .Where(Function(x) x.LastWriteTime >= since).OrderBy(Function(x) x.LastWriteTime).LastOrDefault()
+            If p IsNot Nothing AndAlso File.ReadAllText(p.FullName).TrimEnd().EndsWith("%%EOF") Then
+                Process.Start("pdftoppm", "-r 100 -png """ & p.FullName & """ """ & Path.Combine(d, "p") & """").WaitForExit()
+                p.Delete()
+                Exit For
+            End If
             Threading.Thread.Sleep(500)
         Next
-        Return Nothing
-    End Function
+        Dim pages = Directory.GetFiles(d).OrderBy(Function(x) x).Select(Function(x) New Drawing.Bitmap(x)).ToArray()
+        Assert.Equal(preview.Length, pages.Length)
+        For i = 0 To pages.Length - 1
+            Dim a = Ink(preview(i)), b = Ink(pages(i))
+            Assert.True(Math.Abs(preview(i).Width / preview(i).Height - pages(i).Width / pages(i).Height) < 0.02 AndAlso
+                        Math.Abs(a.Left - b.Left) < 0.02 AndAlso Math.Abs(a.Top - b.Top) < 0.02 AndAlso
+                        Math.Abs(a.Right - b.Right) < 0.02 AndAlso Math.Abs(a.Bottom - b.Bottom) < 0.02,
+                        "page " & (i + 1) & ": preview " & preview(i).Size.ToString() & " " & a.ToString() & ", printed " & pages(i).Size.ToString() & " " & b.ToString())
+        Next
+    End Sub
 
-    ' The pages a preview window shows once it has rendered them (Mono renders as it paints), or 0.
-    Private Shared Function Shown(c As PrintPreviewControl) As Integer
-        Dim p = GetType(PrintPreviewControl).GetField("page_infos", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(c)
-        Return If(p Is Nothing, 0, CType(p, Array).Length)
+    ' The box of a page's drawing (its pixels darker than light grey), as fractions of the page.
+    Private Shared Function Ink(b As Drawing.Bitmap) As Drawing.RectangleF
+        Dim d = b.LockBits(New Drawing.Rectangle(0, 0, b.Width, b.Height), Drawing.Imaging.ImageLockMode.ReadOnly, Drawing.Imaging.PixelFormat.Format32bppArgb)
+        Dim px(b.Width * b.Height - 1) As Integer
+        Runtime.InteropServices.Marshal.Copy(d.Scan0, px, 0, px.Length)
+        b.UnlockBits(d)
+        Dim x0 = b.Width, y0 = b.Height, x1 = 0, y1 = 0
+        For i = 0 To px.Length - 1
+            If Math.Min(px(i) And &HFF, Math.Min(px(i) >> 8 And &HFF, px(i) >> 16 And &HFF)) < 200 Then
+                x0 = Math.Min(x0, i Mod b.Width) : x1 = Math.Max(x1, i Mod b.Width + 1)
+                y0 = Math.Min(y0, i \ b.Width) : y1 = Math.Max(y1, i \ b.Width + 1)
+            End If
+        Next
+        Return Drawing.RectangleF.FromLTRB(x0 / b.Width, y0 / b.Height, x1 / b.Width, y1 / b.Height)
     End Function
 
     <Fact>
     Public Sub The_print_menu_previews_and_prints_every_section_of_the_report()
         Dim f = Start_With_Beams()
-        Dim title = "PrintTests" & Now.Ticks
-        f.txtProject.Text = title
         Dim nNGBeams = mHari.Skip(1).Count(Function(h) h.sAllHantei = "NG")
         Assert.Equal(1, nNGBeams)
         ' 表紙, 方針 (4 pages: Include/Z1-Z4.emf), 数量表, 検討一覧, NG一覧, one 修正提案 page per NG
         ' beam, 計算書.
         Dim n = 1 + 4 + 1 + 1 + 1 + nNGBeams + 1
 
-        Dim shown As String = Nothing
+        Dim pageText As String = Nothing, preview As Drawing.Bitmap() = Nothing
         Using m As New Modal
             m.Add(Of dlgPrintList)(Sub(d)
                                        For Each c In {d.chkPHyousi, d.chkPHousin, d.chkPSuuryou, d.chkPKentou, d.chkPNGList, d.chkPTeian, d.chkPKeisan}
@@ -58,19 +80,20 @@ Public Class PrintTests
             ' The preview, once it has rendered the report.
             m.Add(Function(p) TypeOf p Is frmPrintPreview AndAlso DirectCast(p, frmPrintPreview).tslPage.Text <> "",
                   Sub(p)
-                      shown = DirectCast(p, frmPrintPreview).tslPage.Text
+                      pageText = DirectCast(p, frmPrintPreview).tslPage.Text
+                      preview = Shown(DirectCast(p, frmPrintPreview).ExPrintPreviewControl)
                       DirectCast(p, frmPrintPreview).tsbClose.PerformClick()
                   End Sub)
             f.tsmPrint.PerformClick()
         End Using
-        Assert.Equal("1 / " & n, shown)
+        Assert.Equal("1 / " & n, pageText)
         Assert.Equal(CShort(n), mPrin.MaxPageNo)
         ' The NG list flags exactly the kinds the rings fail.
         Dim failed = mHari.Skip(1).SelectMany(Function(h) h.mRing.Skip(1).Take(h.nRing)).SelectMany(Function(r) r.sHantei.Split(" "c)).Where(Function(s) s.EndsWith("_NG")).Distinct()
         Assert.Equal(failed.OrderBy(Function(s) s), mNGList.Skip(1).Take(nNGList).Where(Function(g) g.nFlag = 1).Select(Function(g) g.sNG_Sign).OrderBy(Function(s) s))
         Assert.Contains("RA_NG", failed)
 
-        ' OK prints the same pages to the printer.
+        ' OK prints the preview's pages to the printer.
         Dim since = Now.AddSeconds(-2)
         Dim said As New List(Of String)
         Using m As New Modal
@@ -80,28 +103,23 @@ Public Class PrintTests
             f.tsmPrint.PerformClick()
         End Using
         Assert.Equal({"印刷が終了しました。"}, said.ToArray())
-        Dim text As String = Nothing
-        Dim pdf = Printed(title, since, text)
-        Assert.Equal(n, text.Count(Function(c) c = vbFormFeed))
-        File.Delete(pdf)
+        Printed_As(preview, since)
     End Sub
 
     ' The ring detail's 印刷 (frmShowRing → frmPrintMQView): the checked rings, three a page.
     <Fact>
     Public Sub The_ring_detail_previews_and_prints_its_checked_rings_three_a_page()
         Dim f = Start_With_Beams()
-        Dim title = "PrintTests" & Now.Ticks
-        f.txtProject.Text = title
         f.dgvHari.CurrentCell = f.dgvHari(0, 2)               ' G3, four rings
         Dim since = Now.AddSeconds(-2)
-        Dim pages As Integer
+        Dim preview As Drawing.Bitmap() = Nothing
         Using m As New Modal
             m.Add(Of frmInpHari)(Sub(d)
                                      m.Add(Of frmShowRing)(Sub(r)
                                                                r.BbtnClstAllOn.PerformClick()
-                                                               m.Add(Function(q) TypeOf q Is frmPrintMQView AndAlso Shown(DirectCast(q, frmPrintMQView).ExPrintPreviewControlMQ) > 0,
+                                                               m.Add(Function(q) TypeOf q Is frmPrintMQView AndAlso Shown(DirectCast(q, frmPrintMQView).ExPrintPreviewControlMQ).Length > 0,
                                                                      Sub(q)
-                                                                         pages = Shown(DirectCast(q, frmPrintMQView).ExPrintPreviewControlMQ)
+                                                                         preview = Shown(DirectCast(q, frmPrintMQView).ExPrintPreviewControlMQ)
                                                                          m.AddMsg()
                                                                          DirectCast(q, frmPrintMQView).tsbPrintMQ.PerformClick()
                                                                          r.OK_Button.PerformClick()
@@ -113,11 +131,8 @@ Public Class PrintTests
                                  End Sub)
             f.tsbHariEdit.PerformClick()
         End Using
-        Assert.Equal(2, pages)
-        Dim text As String = Nothing
-        Dim pdf = Printed(title, since, text)
-        Assert.Equal(2, text.Count(Function(c) c = vbFormFeed))
-        File.Delete(pdf)
+        Assert.Equal(2, preview.Length)
+        Printed_As(preview, since)
     End Sub
 
 End Class

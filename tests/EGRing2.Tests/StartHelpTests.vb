@@ -53,7 +53,24 @@ Public Class StartHelpTests
             f.tsmKiyaku.PerformClick()
         End Using
         Assert.StartsWith("利用規約", terms)
-        ' 取扱説明書 (tsmTorisetu) comes here.
+
+        ' 取扱説明書: the manual beside the program goes to the system's opener (an xdg-open of the
+        ' test's, first on PATH, that writes down what it got); the program stays up.
+        Dim dir = TempDir(), got = Path.Combine(dir, "got"), path0 = Environment.GetEnvironmentVariable("PATH")
+        File.WriteAllText(Path.Combine(dir, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > '" & got & "'" & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(dir, "xdg-open")).WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", dir & ":" & path0)
+        Try
+            f.tsmTorisetu.PerformClick()
+            For i = 1 To 100
+                If File.Exists(got) AndAlso File.ReadAllText(got).EndsWith(vbLf) Then Exit For
+                Threading.Thread.Sleep(100)
+            Next
+        Finally
+            Environment.SetEnvironmentVariable("PATH", path0)
+        End Try
+        Assert.Equal(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Manual2.pdf") & vbLf, File.ReadAllText(got))
+        Assert.True(f.Visible)
     End Sub
 
 End Class

@@ -64,8 +64,8 @@ Public Module TestEnv
     End Sub
 
     ' A KAP csv (layout 2) of one ring a row, each row "ring no,beam ID,FL,sign,size,joint,L,Lh,d,E"
-    ' (mm) and, if given, the size of both ends; the other columns: X1, Y1, 大梁, Ff and Fw 325, no
-    ' end sizes unless given, iL1 and iL2 600, floor load 6000, width 3000, no shear or axial force.
+    ' (mm); the other columns: X1, Y1, 大梁, Ff and Fw 325, no end sizes, iL1 and iL2 600, floor
+    ' load 6000, width 3000, no shear or axial force.
     Public Function KapCsv(file As String, ParamArray rows() As String) As String
         Dim head As New List(Of String) From {"No", "01_リングNO"}
         For i = 2 To 34 : head.Add("c" & i.ToString("00")) : Next
@@ -73,9 +73,8 @@ Public Module TestEnv
         Dim lines As New List(Of String) From {"KAP出力,テスト物件", "header_end", String.Join(",", head)}
         For n = 0 To rows.Length - 1
             Dim v = rows(n).Split(","c)
-            Dim ends = If(v.Length > 10, {v(10), "325", "325", v(10), "325", "325"}, {"", "", "", "", "", ""})
-            lines.Add(String.Join(",", {CStr(n + 1), v(0), v(1), v(2), "X1", "Y1", v(3), "G", v(4), "325", "325"}.Concat(ends).Concat(
-                                       {v(5), v(6), v(7), "600", "600", "0", "0", "0", "0", v(8), v(9), "6000", "3000", "0", "0", "0", "0", ""})))
+            lines.Add(String.Join(",", {CStr(n + 1), v(0), v(1), v(2), "X1", "Y1", v(3), "G", v(4), "325", "325", "", "", "", "", "", "",
+                                       v(5), v(6), v(7), "600", "600", "0", "0", "0", "0", v(8), v(9), "6000", "3000", "0", "0", "0", "0", ""}))
         Next
         System.IO.File.WriteAllText(file, String.Join(vbCrLf, lines) & vbCrLf, SJIS)
         Return file
