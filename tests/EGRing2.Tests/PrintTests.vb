@@ -21,9 +21,10 @@ Public Class PrintTests
     ' The PDF that CUPS-PDF writes for the job printed since (the newest one, once it is complete)
     ' has the preview's pages: as many, each of its shape, drawn to its edges. The PDF is deleted.
     Private Shared Sub Printed_As(preview As Drawing.Bitmap(), since As Date)
-        Dim d = TempDir()
+        Dim d = TempDir(), pdfs = New DirectoryInfo(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF"))
         For i = 1 To 120
-            Dim p = New DirectoryInfo(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")).GetFiles("*.pdf") _
+            pdfs.Refresh()      ' CUPS-PDF makes the folder with its first job
+            Dim p = If(pdfs.Exists, pdfs.GetFiles("*.pdf"), {}) _
                 .Where(Function(x) x.LastWriteTime >= since).OrderBy(Function(x) x.LastWriteTime).LastOrDefault()
             If p IsNot Nothing AndAlso File.ReadAllText(p.FullName).TrimEnd().EndsWith("%%EOF") Then
                 Process.Start("pdftoppm", "-r 100 -png """ & p.FullName & """ """ & Path.Combine(d, "p") & """").WaitForExit()
