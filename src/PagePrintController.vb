@@ -29,7 +29,8 @@ Public Class PagePrintController
         Using doc As New System.Drawing.Printing.PrintDocument
             doc.PrinterSettings = pDoc.PrinterSettings
             doc.DocumentName = pDoc.DocumentName
-            doc.PrintController = pcPrint
+            ' Not the document's own controller: Mono's preview control leaves its own there.
+            doc.PrintController = New System.Drawing.Printing.StandardPrintController
             ' Mono gives the whole job the paper of the default page settings.
             doc.DefaultPageSettings.PaperSize = pc.mPaper
             doc.DefaultPageSettings.Landscape = False

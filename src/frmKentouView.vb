@@ -229,12 +229,7 @@ Public Class frmKentouView
 
         ' Print returns only after all pages have been produced, so the cursor reset and the
         ' prompt come after the whole job.
-        ' The preview control keeps its own print controller in the document (Mono): print with
-        ' the standard one, then give the preview its own back.
-        Dim pcPreview As System.Drawing.Printing.PrintController = prt.PrintController
-        prt.PrintController = New System.Drawing.Printing.StandardPrintController
         PagePrintController.Print_Pages(prt)
-        prt.PrintController = pcPreview
 
         prt = Nothing
         Cursor.Current = Cursors.Default

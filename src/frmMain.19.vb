@@ -130,14 +130,13 @@ Partial Public Class frmMain
             ' shows by default.
             PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
             PrintDocument1.DocumentName = mINP.sProject
+            dlgPrintPreview.ExPrintPreviewControl.Document = PrintDocument1
             Select Case sPrint_Type
                 Case "PRINT"
                     PagePrintController.Print_Pages(PrintDocument1)
                     sTmp = "印刷が終了しました。"
                     MsgBox(sTmp, MsgBoxStyle.OkCancel Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "印刷")
                 Case "PREVIEW"
-                    ' Set only here: Mono's preview control puts its own print controller into the document.
-                    dlgPrintPreview.ExPrintPreviewControl.Document = PrintDocument1
                     dlgPrintPreview.ShowDialog()
             End Select
         End If

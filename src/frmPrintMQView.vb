@@ -154,8 +154,6 @@ Public Class frmPrintMQView
 
         ' The message below appears only after Print returns, and the form then closes whichever
         ' button is pressed.
-        ' Mono's preview control left its own print controller in the document.
-        frmMain.PrintDocument1.PrintController = New System.Drawing.Printing.StandardPrintController
         PagePrintController.Print_Pages(frmMain.PrintDocument1)  ' イベントProc PrintDocum1_PrintPageが起動する
 
         Dim S As String
