@@ -28,10 +28,12 @@ Public Class ComboBoxForm
     Private Sub DrawRectangle()
         Try
 
-            ControlPaint.DrawBorder(Me.CreateGraphics(), Me.ClientRectangle, BorderColor, BorderWidth, BorderStyle, _
-                BorderColor, BorderWidth, BorderStyle, _
-                BorderColor, BorderWidth, BorderStyle, _
-                BorderColor, BorderWidth, BorderStyle)
+            Using g As Drawing.Graphics = Me.CreateGraphics()
+                ControlPaint.DrawBorder(g, Me.ClientRectangle, BorderColor, BorderWidth, BorderStyle, _
+                    BorderColor, BorderWidth, BorderStyle, _
+                    BorderColor, BorderWidth, BorderStyle, _
+                    BorderColor, BorderWidth, BorderStyle)
+            End Using
 
         Catch
 
