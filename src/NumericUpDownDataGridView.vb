@@ -17,7 +17,7 @@ Public Class NumericUpDownColumnEx
         Set(ByVal value As DataGridViewCell)
 
             ' セルの型を確認
-            If value IsNot Nothing AndAlso Not value.[GetType]().IsAssignableFrom(GetType(NumericUpDownCell)) Then Throw New InvalidCastException("Must be a CalendarCell")
+            If value IsNot Nothing AndAlso Not GetType(NumericUpDownCell).IsAssignableFrom(value.[GetType]()) Then Throw New InvalidCastException("Must be a CalendarCell")
 
             ' Nothing is accepted. Any other template must pass the type check above or an
             ' exception is thrown.
@@ -32,7 +32,7 @@ Public Class NumericUpDownCell
 
     Public Sub New()
         'カスタマイズされたプロパティを新規セルに適用します
-        Me.Style.Format = "0"
+        Me.Style.Format = "0.00"
 
     End Sub
 
@@ -50,7 +50,11 @@ Public Class NumericUpDownCell
         Dim ctl As NumericUpDownEditingControl = DirectCast(DataGridView.EditingControl, NumericUpDownEditingControl)
 
         ' 編集コントロールのプロパティを設定
-        ctl.Value = CDec(Me.Value)
+        If String.IsNullOrEmpty(Convert.ToString(Me.Value)) Then
+            ctl.Value = ctl.Minimum
+        Else
+            ctl.Value = Math.Min(Math.Max(CDec(Me.Value), ctl.Minimum), ctl.Maximum)
+        End If
     End Sub
 
     ' 新しい編集コントロールのタイプを返す
@@ -101,7 +105,7 @@ Class NumericUpDownEditingControl
             '通常は、セルにはコントロールの値が入れられる
             ' セル値を変更します。
             '
-            Return Value.ToString("0")
+            Return Value.ToString("0.00")
         End Get
 
         Set(ByVal value As Object)
@@ -114,8 +118,8 @@ Class NumericUpDownEditingControl
 
     ' 編集されたセルの書式設定された値を検索する
     Public Overloads Function GetEditingControlFormattedValue(ByVal context As DataGridViewDataErrorContexts) As Object Implements IDataGridViewEditingControl.GetEditingControlFormattedValue
-        ' The "0" format rounds to a whole number, so 0.25 gives "0" and 0.75 gives "1".
-        Return Me.Value.ToString("0")
+        ' The "0.00" format keeps two decimals, so 0.25 gives "0.25".
+        Return Me.Value.ToString("0.00")
     End Function
 
     ' コントロールのフォント、色、および背景色を変更する
@@ -191,9 +195,11 @@ Class NumericUpDownEditingControl
     Protected Overrides Sub OnValueChanged(ByVal eventargs As EventArgs)
         ' 値が変更されたことを通知
         valueIsChanged = True
-        ' Marks the cell dirty so the grid commits the edit. This needs EditingControlDataGridView
-        ' to be set before the value changes.
-        Me.EditingControlDataGridView.NotifyCurrentCellDirty(True)
+        ' Marks the cell dirty so the grid commits the edit. This is skipped while
+        ' EditingControlDataGridView is not yet set.
+        If Me.EditingControlDataGridView IsNot Nothing Then
+            Me.EditingControlDataGridView.NotifyCurrentCellDirty(True)
+        End If
         MyBase.OnValueChanged(eventargs)
     End Sub
 
