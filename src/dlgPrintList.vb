@@ -36,6 +36,7 @@ Public Class dlgPrintList
         'チェックボックスから印刷リストの作成
         sCNTS = sCNTS + chkPHyousi.CheckState
         sCNTS = sCNTS + chkPHousin.CheckState
+        If chkPKubun.Enabled Then sCNTS = sCNTS + chkPKubun.CheckState
         ' Sections are weighted so a single total shows which sections are checked. Quantity table
         ' counts 100, fix proposal 200, calculation 400, the others 1 each. For example, quantity
         ' table plus fix proposal gives 300, which no rule below matches. The highest total is
@@ -62,8 +63,7 @@ Public Class dlgPrintList
         mPrintList.n_chkVersion = chkVersion.CheckState
         mPrintList.n_chkPrintOK = chkPrintOK.CheckState
 
-        ' The classification checkbox is not counted, so checking only that box totals 0 and is
-        ' refused.
+        ' A total of 0 means no section is checked, and the selection is refused.
         If sCNTS = 0 Then
             Set_PrintList = -1
             sMsg = "印刷対象は１つ以上にチェックを付けてください。"
