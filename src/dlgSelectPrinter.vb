@@ -24,9 +24,9 @@ Public Class dlgSelectPrinter
         '現在締める実行中のプリンタを初期設定値に入れる
         Dim prtName As String
         prtName = frmMain.PrintDocument1.PrinterSettings.PrinterName
-        ' FindString matches by prefix and returns -1 when no name matches, which leaves no
+        ' FindStringExact matches the whole name and returns -1 when no name matches, which leaves no
         ' printer selected.
-        cmbPrinters.SelectedIndex = cmbPrinters.FindString(prtName)
+        cmbPrinters.SelectedIndex = cmbPrinters.FindStringExact(prtName)
 
         ''用紙サイズはA4に固定
         cmbPaperSize.Items.Add("A4")
