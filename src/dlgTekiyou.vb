@@ -123,7 +123,7 @@ Public Class dlgTekiyou
             ElseIf mdlEGRing.mTeki.nchkNoMp <> Me.chkNoMp.CheckState Then
                 mdlEGRing.mDoc.fEdit = True
                 Set_Teki = 1
-            ElseIf mdlEGRing.mTeki.nchkNoWeb <> Me.chkNoWeb.CheckState Then
+            ElseIf mdlEGRing.mTeki.nchkB_7D18_D2 <> Me.chkB_7D18_D2.CheckState Then 'B 7D/18-d/2
                 mdlEGRing.mDoc.fEdit = True
                 Set_Teki = 1
             End If
