@@ -118,6 +118,7 @@ Public Class frmCheck
         Dim sW As Double = 1                    '表示計数
         Dim xPrev, x1, x2, x3, x4, y1, y2, y3, y4 As Single
 
+        pW = picGraph.Width
         fSize = pW / 20.2
         iW1 = 0.03 * fSize
         ' Dimension dots are filled circles of diameter iW centred on their point, which is why
@@ -330,9 +331,9 @@ Public Class frmCheck
                         hGra.DrawArc(myPen5, x4, y4, w1, h1, 135, -90)
                     End If
 
-                    x1 = xRight - (.inH.iL1 / 2 + .inH.iL7) / 1000 * wS
+                    x1 = xRight - (.inH.iL2 / 2 + .inH.iL8) / 1000 * wS
                     y1 = yTop
-                    w1 = (.inH.iL1 + .inH.iL7 * 2) / 1000 * wS
+                    w1 = (.inH.iL2 + .inH.iL8 * 2) / 1000 * wS
                     h1 = (.tf + 0.02) * wS
                     hGra.DrawRectangle(myPen5, x1, y1, w1, h1)
                     y1 = yBottom - h1
@@ -366,9 +367,9 @@ Public Class frmCheck
                         hGra.DrawArc(myPen5, x4, y4, w1, h1, 135, -90)
                     End If
 
-                    x1 = xRight - .inH.iL1 / 2 / 1000 * wS
+                    x1 = xRight - .inH.iL2 / 2 / 1000 * wS
                     y1 = yTop
-                    w1 = .inH.iL1 / 1000 * wS
+                    w1 = .inH.iL2 / 1000 * wS
                     h1 = (.tf + 0.02) * wS
                     hGra.DrawRectangle(myPen5, x1, y1, w1, h1)
                     y1 = yBottom - h1
@@ -404,7 +405,7 @@ Public Class frmCheck
                     y1 = yTop
                     y2 = yBottom + (yBottom - yTop) * 0.2
                     y3 = yTop + (.tf + 0.02) * wS
-                    y4 = y2 - .tf * 0.02 * wS
+                    y4 = y2 - (.tf + 0.02) * wS
                     x1 = xRight - .inH.iL1 / 1000 / 2 * wS
                     x2 = xRight + .inH.iL1 / 1000 / 2 * wS
                     x3 = xRight - (.tw / 2 + 0.005) * wS
