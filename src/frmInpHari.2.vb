@@ -513,6 +513,7 @@ Partial Public Class frmInpHari
 
         I = (tB * tH ^ 3 - (tB - tw) * (tH - 2 * tf) ^ 3) / 12
 
+        EI = E * I
     End Function
 
 End Class
