@@ -206,6 +206,7 @@ Partial Public Class frmInpHari
         Else
 
         End If
+        dlg.Dispose()
 
     End Sub
 
@@ -603,6 +604,13 @@ Partial Public Class frmInpHari
                                 Case 1
                                     iH.inH.nSetugou = 10
                             End Select
+                        ElseIf (i1 = 1) Then
+                            Select Case cmbRTan.SelectedIndex
+                                Case 0
+                                    iH.inH.nSetugou = 9
+                                Case 1
+                                    iH.inH.nSetugou = 11
+                            End Select
                         End If
                     Case 2
                         'ピ・梁/梁・柱
@@ -761,6 +769,7 @@ Partial Public Class frmInpHari
                     Case 12, 13, 14, 15
                         '-
                         chkW4.Enabled = True
+                        chkW5.CheckState = CheckState.Unchecked
                         chkW5.Enabled = False
                     Case Else
                         chkW4.CheckState = CheckState.Unchecked
