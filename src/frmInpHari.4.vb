@@ -164,7 +164,7 @@ Partial Public Class frmInpHari
                     Case 0
                         '=== 横打ちで梁の構造方向ON（R側）===
                         chkRNotSosei.Enabled = True
-                    Case 1
+                    Case 1, 2
                         '=== 横打ちで梁の構造方向OFF( R側）===
                         chkRNotSosei.Enabled = False
                 End Select
@@ -406,6 +406,7 @@ Partial Public Class frmInpHari
 
         Dim nOpN As Int16            'リング間の開口巾（左）
         Dim nOpS As Int16            'リング間の開口巾（右）
+        Dim nSrcRow(0) As Integer    'リングの元の行
 
         ' The row is removed and iH is cleared before any validation. A later -1 return therefore
         ' still leaves the row deleted and iH.nRing at 0 or partly filled.
@@ -555,6 +556,8 @@ Partial Public Class frmInpHari
 
                         '=== リング数分の配列の拡張 ===
                         ReDim Preserve iH.mRing(iH.nRing)
+                        ReDim Preserve nSrcRow(iH.nRing)
+                        nSrcRow(iH.nRing) = i
 
                         With iH.mRing(iH.nRing)
                             .sRingNo = sRingNo
@@ -648,7 +651,7 @@ Partial Public Class frmInpHari
                 End With
             Next
             For i = 1 To iH.nRing
-                dgvRing.Rows(i - 1).Cells(3).Value = iH.mRing(i).Lh * 1000
+                dgvRing.Rows(nSrcRow(i)).Cells(3).Value = iH.mRing(i).Lh * 1000
             Next
         Else
 
@@ -694,14 +697,30 @@ Partial Public Class frmInpHari
                 iH.mRing(i).pLh = Round_2M(iH.mRing(i).Lh - iH.mRing(i - 1).Lh)
             Next
 
+            Dim oCells(iH.nRing, dgvRing.ColumnCount - 1) As Object
+            Dim sTips(iH.nRing) As String
             For i = 1 To iH.nRing
+                For j = 0 To dgvRing.ColumnCount - 1
+                    oCells(i, j) = dgvRing.Rows(nSrcRow(i)).Cells(j).Value
+                Next
+                sTips(i) = dgvRing.Rows(nSrcRow(i)).Cells(6).ToolTipText
+            Next
+
+            For i = 1 To iH.nRing
+                nn = CInt(Val(CStr(lstSort.Items(i - 1)).Split("_"c)(1)))
+                For j = 0 To dgvRing.ColumnCount - 1
+                    dgvRing.Rows(i - 1).Cells(j).Value = oCells(nn, j)
+                Next
+                dgvRing.Rows(i - 1).Cells(6).ToolTipText = sTips(nn)
                 With iH.mRing(i)
                     dgvRing.Rows(i - 1).Cells(0).Value = .sRingNo
 
                     '＊＊＊ 社外規格の有無     2010.02.04.  START ＊＊＊
                     If Check_D_OK(.d) = 1 Then
                         dgvRing.Rows(i - 1).Cells(1).Value = CStr(.d * 1000)
-                        dgvRing.Rows(i - 1).Cells(15).Value = CStr(.d_KAP * 1000) '異形対応
+                        If dgvRing.Rows(i - 1).Cells(15).Value <> "★" Then
+                            dgvRing.Rows(i - 1).Cells(15).Value = CStr(.d_KAP * 1000) '異形対応
+                        End If
                     Else
                         dgvRing.Rows(i - 1).Cells(1).Value = "適応外"
                         dgvRing.Rows(i - 1).Cells(15).Value = CStr(.d_KAP * 1000) '異形対応
