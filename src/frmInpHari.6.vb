@@ -38,6 +38,7 @@ Partial Public Class frmInpHari
                 .lblHariFW.Text = iH.inH.MFw
             End With
             frmRing.ShowDialog()
+            frmRing.Dispose()
 
             ' Redraws the grid from iH after the modal dialog closes.
             Call Show_dgvRing_All()
@@ -666,7 +667,7 @@ Partial Public Class frmInpHari
         Dim i As Short
         Dim msg1 As String = "リングの個別応力設定を解除します。"
         Dim n As Integer
-        n = MsgBox(msg1, vbCritical Or vbOKCancel Or vbQuestion, "個別応力解除")
+        n = MsgBox(msg1, vbOKCancel Or vbQuestion, "個別応力解除")
         ' Anything but OK changes nothing.
         If n = vbOK Then
             ' Only rings whose nInpStress is 1 are reset to 0; other values are left alone.
