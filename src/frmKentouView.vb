@@ -16,9 +16,9 @@ Public Class frmKentouView
         If mPrin.MaxPageNo > 1 Then
             nPrintKentouK = 1
             Set_Button(nPrintKentouK)
-            ' Set_Button clears the page text written above, so this call puts "1/2" and page 1
-            ' back.
-            tsbDNK_Click(sender, e)
+            ' Set_Button clears the page text written above and both pages show, so only the
+            ' first page is put back.
+            ExPrintPreviewControlK.StartPage = 0
         End If
 
     End Sub
@@ -26,9 +26,11 @@ Public Class frmKentouView
         Dim succeeded As Integer
 
         '画面の情報を書き込む
-        succeeded = WritePrivateProfileString("frmKentouView", "LOCATION_X", Me.Location.X, sInifileName)
-        succeeded = WritePrivateProfileString("frmKentouView", "LOCATION_Y", Me.Location.Y, sInifileName)
-        succeeded = WritePrivateProfileString("frmKentouView", "WINDOWSTATE", Me.WindowState, sInifileName)
+        If (Me.WindowState <> FormWindowState.Minimized) Then
+            succeeded = WritePrivateProfileString("frmKentouView", "LOCATION_X", Me.Location.X, sInifileName)
+            succeeded = WritePrivateProfileString("frmKentouView", "LOCATION_Y", Me.Location.Y, sInifileName)
+            succeeded = WritePrivateProfileString("frmKentouView", "WINDOWSTATE", Me.WindowState, sInifileName)
+        End If
         ' Size is saved only in the normal state, so a maximized or minimized window keeps the
         ' last normal size in the file.
         If (Me.WindowState = FormWindowState.Normal) Then
@@ -236,7 +238,7 @@ Public Class frmKentouView
 
         Buf = "印刷が終了しました。"
         Buf = Buf & vbCr & "検討情報ダイアログを閉じますか？"
-        i = MsgBox(Buf, MsgBoxStyle.YesNo Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "検討情報")
+        i = MsgBox(Buf, MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "検討情報")
         If i = MsgBoxResult.Yes Then
             Me.Close()
         Else
