@@ -548,11 +548,11 @@ Partial Public Class frmMain
         h = 0
         ReturnVerticalCount = nHari
         ' Fits beams onto this page starting at mPrin.NowNo. Each beam takes nRing table rows,
-        ' padded to at least 3, and the page holds 39 rows. The test adds the raw nRing, while the
-        ' running total h adds the padded count. Example: nRing 5, 2, 10 gives h = 5, 8, 18.
+        ' padded to at least 3, and the page holds 39 rows. The test and the running total h both
+        ' use the padded count. Example: nRing 5, 2, 10 gives h = 5, 8, 18.
         ' ReturnVerticalCount stays nHari when every remaining beam fits.
         For nBuffUnit = mdlEGRing.mPrin.NowNo To nHari
-            If mHari(nBuffUnit).nRing + h <= 39 Then
+            If Math.Max(mHari(nBuffUnit).nRing, 3) + h <= 39 OrElse nBuffUnit = mdlEGRing.mPrin.NowNo Then
                 If mHari(nBuffUnit).nRing < 3 Then
                     h = h + 3
                 Else
@@ -658,6 +658,7 @@ HEADEREND:
         pFont9.Dispose()
         pFont8.Dispose()
         pFont7.Dispose()
+        pFont6.Dispose()
         sf.Dispose()
         ' mPrin.NowNo tells the next call where to resume. -1 means every beam up to nHari has
         ' been drawn.
