@@ -544,6 +544,12 @@ Partial Public Class frmMain
         sR2 = tRowPitch * 8
         e.Graphics.DrawRectangle(p2, oX1, ty1, sR, sR2)
 
+        tFormat.Dispose()
+        FontB.Dispose()
+        Font8.Dispose()
+        Font7.Dispose()
+        font6.Dispose()
+
     End Sub
 
 
@@ -648,6 +654,12 @@ Partial Public Class frmMain
                 e.Graphics.DrawString(ts, font6, Brushes.Black, x, y)
             End If
         End With
+
+        tFormat.Dispose()
+        FontB.Dispose()
+        Font8.Dispose()
+        Font7.Dispose()
+        font6.Dispose()
     End Sub
 
 
