@@ -667,20 +667,21 @@ Partial Public Class frmMain
             End Select
 
             intRing2 = 0
+            nRingE = Math.Min(nRingE, iRing2)
 
             LineY1 = btnY + Pmm(10) + H * 5
-            ' Rows are filtered here rather than by range, and intRing2 counts only rows actually
-            ' drawn, so skipped OK rings leave no gap. The Or operands are all evaluated, so
-            ' .mRing(iRing) is read for every index in the range.
+            ' The range runs over positions in intRing, which lists only the rings counted above,
+            ' and intRing2 counts only rows actually drawn, so skipped OK rings leave no gap. The
+            ' Or operands are all evaluated, so .mRing(intRing(iRing)) is read for every position.
             For iRing = nRingS To nRingE
                 If mPrintList.n_chkPrintOK = 1 Or _
-                   (.mRing(iRing).sHantei <> "OK" Or _
+                   (.mRing(intRing(iRing)).sHantei <> "OK" Or _
                     nKentouType = 0 Or nKentouType = 1) Then
                     intRing2 = intRing2 + 1
                     '
                     RowY = LineY1 + H * (intRing2 + 1) + Pmm(0.5) + (H_Maejitu - H_SmallHei) / 2
 
-                    With .mRing(iRing)
+                    With .mRing(intRing(iRing))
                         '記号
                         If mMuhokyou.fSetMuhokyou = True And .fFusaiyou = True Then
                             sPrint = .sRingNo
