@@ -237,6 +237,7 @@ Partial Public Class frmMain
         f9.Dispose()
         f8.Dispose()
         f7.Dispose()
+        f6.Dispose()
         sf.Dispose()
     End Sub
 
