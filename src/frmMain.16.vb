@@ -671,7 +671,7 @@ Partial Public Class frmMain
 
                 ' On the right, Xrng1 moves leftwards through iLL2 / 2, iL8 and iL4, then the
                 ' plastic zone.
-                If mHari(n).inH.iL8 > 0 Then
+                If mHari(n).inH.fRSetuType = 0 And mHari(n).inH.iL8 > 0 Then
                     Xrng2 = Xrng1
                     Xrng1 = Xrng2 - mHari(n).inH.iL8 / 1000 * tCMz
                     e.Graphics.DrawLine(penR_025, Xrng1, Yrn1_Dim8, Xrng1, Yrn1_Dim3)      'L
