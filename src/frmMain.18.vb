@@ -195,7 +195,6 @@ Partial Public Class frmMain
 
         allW = aL(9) - aL(6)
         buf = "長期応力"
-        allW = 24
         sz = e.Graphics.MeasureString(buf, MojiFont_U, 1000, sf)
         x0 = mLeft + Pmm(aL(6) + allW / 2) - sz.Width / 2
         ' Group labels sit on the upper header row, and their sub-labels at yy2 + cell_h on the
