@@ -2,7 +2,7 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim buf As New Text.StringBuilder
+        Dim buf As New Text.StringBuilder(256)
 
         ' DD100 holds the 16 hole diameters in ascending order, 100 to 750, and DD750 holds the
         ' same values descending, so DD750(i) = DD100(15 - i). The idxMind and idxMaxd settings
