@@ -55,7 +55,7 @@ Partial Public Class frmMain
                 ' dot refers to the ring.
                 inpH = .inH
                 sData = .inH.sIDNO
-                sData = sData & .inH.sIDNO & "|" & .inH.sFL & "|" & .inH.stX & "|" & .inH.stY & "|" & .inH.sSign & "|" & .inH.nSetugou & "|"
+                sData = sData & "|" & .inH.sFL & "|" & .inH.stX & "|" & .inH.stY & "|" & .inH.sSign & "|" & .inH.nSetugou & "|"
                 sData = sData & .inH.nchkW1 & "|" & .inH.dW1_Yukakajyuu & "|" & .inH.dW1_Futanhaba & "|"
                 sData = sData & .inH.nchkW2 & "|" & .inH.dW2_Tairyoku & "|"
                 sData = sData & .inH.nchkW3 & "|" & .inH.dW3_Tawami & "|"
