@@ -547,6 +547,7 @@ Partial Public Class frmMain
             ' And evaluates both sides, so mRing(i) is read for fFusaiyou even when the mode is
             ' off.
             If mMuhokyou.fSetMuhokyou = True And mHari(n).mRing(i).fFusaiyou = True Then
+                sD = mHari(n).mRing(i).sDSizeNSF
                 If mHari(n).mRing(i).sDSizeNSF <> Nothing Then
                     sD = mHari(n).mRing(i).sDSizeNSF
                     ' Nothing and an empty string compare equal in VB, so an empty size never
