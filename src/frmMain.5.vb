@@ -17,6 +17,7 @@ Partial Public Class frmMain
         ' encoded as Shift-JIS, so characters that encoding cannot represent do not survive the
         ' round trip.
         Dim writer As New System.IO.StreamWriter(sEGDFilaname, False, System.Text.Encoding.GetEncoding("shift_jis"))
+        Try
 
         '
         writer.Write("[HEADER]" + vbCrLf)
@@ -331,9 +332,11 @@ Partial Public Class frmMain
         Set_DocPath(sEGDFilaname)
 
         Call Set_Title()
+        Finally
         ' Close flushes the text still buffered in the writer. Until this call, the file on disk
         ' may be incomplete.
         writer.Close()
+        End Try
 
     End Sub
 
