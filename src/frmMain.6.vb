@@ -37,7 +37,7 @@ Partial Public Class frmMain
                 Windows.Forms.MessageBox.Show(msg, "EGリング検討ソフト", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
-            Call WriteEG_csv(dlg.FileName)
+            If WriteEG_csv(dlg.FileName) <> 0 Then Exit Sub
             msg = "EG.csvを書き出しました。"
             MsgBox(msg, vbExclamation, "EG.csv書き出し")
             Exit Sub
@@ -84,14 +84,14 @@ Partial Public Class frmMain
 
         ' そのファイルを他のプロセスが使用していたら終了する
         Try
-            ' A path that does not exist yet raises FileNotFoundException, which is an
-            ' IOException. That exception, and any other IOException, is passed over and writing
-            ' goes on. Only other exceptions stop the export.
+            ' A path that does not exist yet raises FileNotFoundException, which is passed over
+            ' and writing goes on. Any other exception, a sharing violation included, stops the
+            ' export.
             fs = New FileStream(sCSVFilaname, FileMode.Open, FileAccess.ReadWrite, FileShare.ReadWrite)
             ' 問題なくオープンできた場合は閉じる
             fs.Close()
 
-        Catch ex As IOException
+        Catch ex As FileNotFoundException
 
         Catch ex As Exception
 
