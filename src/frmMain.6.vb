@@ -635,7 +635,7 @@ Partial Public Class frmMain
                 Windows.Forms.MessageBox.Show(msg, "EGリング検討ソフト", Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Exclamation)
                 Exit Sub
             End If
-            Call WriteEGRange_csv(dlg.FileName)
+            If WriteEGRange_csv(dlg.FileName) <> 0 Then Exit Sub
             msg = "EGRange.csvを書き出しました。"
             MsgBox(msg, vbExclamation, "EGRange.csv書き出し")
             Exit Sub

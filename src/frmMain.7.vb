@@ -14,8 +14,8 @@ Partial Public Class frmMain
 
         '開けるかチェック
         Dim sFs As System.IO.FileStream = Nothing
-        ' FileMode.Open throws FileNotFoundException when the file does not exist. That is an
-        ' IOException, so it is ignored here and the writer below creates the file. Only other
+        ' FileMode.Open throws FileNotFoundException when the file does not exist. That
+        ' exception is ignored here and the writer below creates the file. Only other
         ' exceptions stop the export.
         Try
             sFs = New System.IO.FileStream( _
@@ -24,7 +24,7 @@ Partial Public Class frmMain
               IO.FileAccess.ReadWrite, _
               IO.FileShare.ReadWrite)
             sFs.Close()
-        Catch ex As System.IO.IOException
+        Catch ex As System.IO.FileNotFoundException
             'ファイルが使用できない場合
         Catch ex As Exception
             ' In automatic execution no dialog is shown. The error is appended to mAuto.sLogText
@@ -42,7 +42,8 @@ Partial Public Class frmMain
         End Try
 
         '開いて書き込み
-        With New System.IO.StreamWriter(sCSVFilaname, False, System.Text.Encoding.GetEncoding("shift_jis"))
+        Using sw As New System.IO.StreamWriter(sCSVFilaname, False, System.Text.Encoding.GetEncoding("shift_jis"))
+        With sw
 
             Dim sCSV As String
 
@@ -170,6 +171,7 @@ Partial Public Class frmMain
 
             .Close()
         End With
+        End Using
 
         ' Returns 0 on success and -1 when the open check reports an error.
         Return 0
