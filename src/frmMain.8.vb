@@ -291,6 +291,7 @@ Partial Public Class frmMain
         pFont8.Dispose()
         pFontBold.Dispose()
         pStrFormat.Dispose()
+        pImage.Dispose()
         ' NowNo picks the diagram file above, so it may only advance after drawing. After diagram
         ' 4 it becomes -1.
         If mPrin.NowNo < 4 Then
