@@ -161,7 +161,7 @@ Partial Public Class frmMain
         sTitle = "補強タイプ"
         szString = e.Graphics.MeasureString(sTitle, objFont_14, 1000, objSF)
         Y_tx = X0
-        e.Graphics.DrawString(sTitle, objFont_12, Brushes.Black, Y_tx, Y_t0)
+        e.Graphics.DrawString(sTitle, objFont_14, Brushes.Black, Y_tx, Y_t0)
 
         y1 = Y0 + Pmm(10) + H_cell
         Y_2 = y1 + (H_cell - H_12) / 2
