@@ -101,6 +101,8 @@ Partial Public Class frmShowRing
             lblDecision15.Text = "-"
             lblDecision15.BackColor = Color.Transparent
 
+            lblStress.Text = "孔位置応力"
+
             ' Leaving here means none of the assignments below run, so every label touched below
             ' must also be reset above.
             Exit Sub
