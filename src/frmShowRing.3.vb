@@ -305,7 +305,9 @@ Partial Public Class frmShowRing
         End If
 
         gMQ.Dispose()
+        Dim oldImg As Image = picM_Q.Image
         picM_Q.Image = bMQ
+        If oldImg IsNot Nothing Then oldImg.Dispose()
 
 
         'レーダーチャート、ラインチャート表示
