@@ -99,6 +99,8 @@ Partial Module mdlEGRing
         'BaSe MaX値設定(整数値5の倍数で)
         MgBuf(0) = CInt(MgBuf(3) * 1000 / 4 / 5) * 5 / 1000
         QgBuf(0) = CInt(QgBuf(3) * 1000 / 4 / 5) * 5 / 1000
+        If MgBuf(0) = 0.0 Then MgBuf(0) = MgBuf(3) / 4
+        If QgBuf(0) = 0.0 Then QgBuf(0) = QgBuf(3) / 4
 
         'MAX値設定
         For cnt1 As Integer = 1 To 4
@@ -160,6 +162,7 @@ Partial Module mdlEGRing
         Next
 
         'メモリ線
+        objPen.Dispose()
         objPen = New Pen(Color.Gray, 1)
 
         '原点
@@ -216,6 +219,7 @@ Partial Module mdlEGRing
         Else
 
             '軸部分描画
+            objPen.Dispose()
             objPen = New Pen(Color.Green, 2.0F)
             Dim p1x, p1y, p2x, p2y, p3x, p3y As Single
             ' The Mhl boundary runs from Mhl on the M axis to the point (Qhl, Mhfl), then straight
@@ -235,22 +239,26 @@ Partial Module mdlEGRing
             objGr.DrawEllipse(objPen, p3x - 2, p3y - 2, 3, 3)
 
             '軸部文字
+            objPen.Dispose()
             objPen = New Pen(Color.Black, 1.0F)
             sWork = "Mhl"
             sSize = objGr.MeasureString(sWork, objFont, 1000, objSFmt)
             objGr.DrawString(sWork, objFont, Brushes.Black, p1x, p1y - sSize.Height)
 
+            objPen.Dispose()
             objPen = New Pen(Color.Black, 1.0F)
             sWork = "Mhfl"
             sSize = objGr.MeasureString(sWork, objFont, 1000, objSFmt)
             objGr.DrawString(sWork, objFont, Brushes.Black, p2x, p2y - sSize.Height)
 
+            objPen.Dispose()
             objPen = New Pen(Color.Black, 1.0F)
             sWork = "Qhl"
             sSize = objGr.MeasureString(sWork, objFont, 1000, objSFmt)
             objGr.DrawString(sWork, objFont, Brushes.Black, p3x, p3y - sSize.Height)
 
             '中心点
+            objPen.Dispose()
             objPen = New Pen(Color.Green, 2.0F)
             ' In this routine the centre point and through points are drawn without a range check,
             ' so anything past the bitmap edge is simply cut off.
@@ -262,6 +270,7 @@ Partial Module mdlEGRing
             If iH.inH.nSetugou >= 0 And iH.inH.nSetugou <= 11 Then
                 ' When J14_S_NG is "-", the whole Mhy line and both of its points are left out.
                 If iR.J14_S_NG <> "-" Then
+                    objPen.Dispose()
                     objPen = New Pen(Color.Red, 2.0F)
                     Dim r_p1x, r_p1y, r_p2x, r_p2y, r_p3x, r_p3y As Single
                     r_p1x = Pos_Left
@@ -279,22 +288,26 @@ Partial Module mdlEGRing
                     objGr.DrawEllipse(objPen, r_p3x - 2, r_p3y - 2, 3, 3)
 
                     '軸部文字
+                    objPen.Dispose()
                     objPen = New Pen(Color.Black, 1.0F)
                     sWork = "Mhy"
                     sSize = objGr.MeasureString(sWork, objFont, 1000, objSFmt)
                     objGr.DrawString(sWork, objFont, Brushes.Black, r_p1x, r_p1y - sSize.Height)
 
+                    objPen.Dispose()
                     objPen = New Pen(Color.Black, 1.0F)
                     sWork = "Mhfy"
                     sSize = objGr.MeasureString(sWork, objFont, 1000, objSFmt)
                     objGr.DrawString(sWork, objFont, Brushes.Black, r_p2x, r_p2y - sSize.Height)
 
+                    objPen.Dispose()
                     objPen = New Pen(Color.Black, 1.0F)
                     sWork = "Qhy"
                     sSize = objGr.MeasureString(sWork, objFont, 1000, objSFmt)
                     objGr.DrawString(sWork, objFont, Brushes.Black, r_p3x, r_p3y - sSize.Height)
 
 
+                    objPen.Dispose()
                     objPen = New Pen(Color.Red, 1.0F)
 
                     '貫通点1
@@ -315,6 +328,7 @@ Partial Module mdlEGRing
                 If mTeki.nchkNoMp = 0 Then
                     Select Case iH.inH.nSetugou
                         Case 0 To 11
+                            objPen.Dispose()
                             objPen = New Pen(Color.Blue, 2.0F)
                             Dim r_p1x, r_p1y, r_p2x, r_p2y, r_p3x, r_p3y As Single
                             r_p1x = Pos_Left
@@ -332,21 +346,25 @@ Partial Module mdlEGRing
                             objGr.DrawEllipse(objPen, r_p3x - 2, r_p3y - 2, 3, 3)
 
                             '軸部文字
+                            objPen.Dispose()
                             objPen = New Pen(Color.Black, 1.0F)
                             sWork = "Mhp"
                             sSize = objGr.MeasureString(sWork, objFont, 1000, objSFmt)
                             objGr.DrawString(sWork, objFont, Brushes.Black, r_p1x, r_p1y - sSize.Height)
 
+                            objPen.Dispose()
                             objPen = New Pen(Color.Black, 1.0F)
                             sWork = "Mhfp"
                             sSize = objGr.MeasureString(sWork, objFont, 1000, objSFmt)
                             objGr.DrawString(sWork, objFont, Brushes.Black, r_p2x, r_p2y - sSize.Height)
 
+                            objPen.Dispose()
                             objPen = New Pen(Color.Black, 1.0F)
                             sWork = "Qhp"
                             sSize = objGr.MeasureString(sWork, objFont, 1000, objSFmt)
                             objGr.DrawString(sWork, objFont, Brushes.Black, r_p3x, r_p3y - sSize.Height)
 
+                            objPen.Dispose()
                             objPen = New Pen(Color.Blue, 1.0F)
 
                             '貫通点1
@@ -471,6 +489,8 @@ Partial Module mdlEGRing
             'BaSe MaX値設定(整数値5の倍数で)
             MgBuf(0) = CInt(MgBuf(3) * 1000 / 4 / 5) * 5 / 1000
             QgBuf(0) = CInt(QgBuf(3) * 1000 / 4 / 5) * 5 / 1000
+            If MgBuf(0) = 0.0 Then MgBuf(0) = MgBuf(3) / 4
+            If QgBuf(0) = 0.0 Then QgBuf(0) = QgBuf(3) / 4
 
             'MAX値設定
             For cnt1 As Integer = 1 To 4
@@ -529,6 +549,7 @@ Partial Module mdlEGRing
             Next
 
             'メモリ線
+            objPen.Dispose()
             objPen = New Pen(Color.Gray, 1)
 
             '原点
@@ -582,6 +603,7 @@ Partial Module mdlEGRing
                 g.DrawString(sWork, objFont, Brushes.Black, tLeft + 80, tTop + 110)
             Else
                 '軸部分描画
+                objPen.Dispose()
                 objPen = New Pen(Color.Green, 1.75)
                 Dim p1x, p1y, p2x, p2y, p3x, p3y As Single
                 p1x = Pos_Left
@@ -599,22 +621,26 @@ Partial Module mdlEGRing
                 g.FillEllipse(Brushes.Green, p3x - 2, p3y - 2, 4, 4)
 
                 '軸部文字
+                objPen.Dispose()
                 objPen = New Pen(Color.Black, 1)
                 sWork = "Mhl"
                 sSize = g.MeasureString(sWork, objFont, 1000, objSFmt)
                 g.DrawString(sWork, objFont, Brushes.Black, p1x, p1y - sSize.Height)
 
+                objPen.Dispose()
                 objPen = New Pen(Color.Black, 1)
                 sWork = "Mhfl"
                 sSize = g.MeasureString(sWork, objFont, 1000, objSFmt)
                 g.DrawString(sWork, objFont, Brushes.Black, p2x, p2y - sSize.Height)
 
+                objPen.Dispose()
                 objPen = New Pen(Color.Black, 1)
                 sWork = "Qhl"
                 sSize = g.MeasureString(sWork, objFont, 1000, objSFmt)
                 g.DrawString(sWork, objFont, Brushes.Black, p3x, p3y - sSize.Height)
 
                 '中心点
+                objPen.Dispose()
                 objPen = New Pen(Color.Green, 1.5)
                 p1x = Pos_Left + Qhl * dMgBase
                 p1y = pos_bottom - Mhl * dQgBase
@@ -631,6 +657,7 @@ Partial Module mdlEGRing
                 'RB向き
                 If iH.inH.nSetugou >= 0 And iH.inH.nSetugou <= 11 Then
                     If iR.J14_S_NG <> "-" Then
+                        objPen.Dispose()
                         objPen = New Pen(Color.Red, 1.75)
                         Dim rb_p1x, rb_p1y, rb_p2x, rb_p2y, rb_p3x, rb_p3y As Single
                         rb_p1x = Pos_Left
@@ -648,22 +675,26 @@ Partial Module mdlEGRing
                         g.FillEllipse(Brushes.Red, rb_p3x - 2, rb_p3y - 2, 4, 4)
 
                         '軸部文字
+                        objPen.Dispose()
                         objPen = New Pen(Color.Black, 1.0F)
                         sWork = "Mhy"
                         sSize = g.MeasureString(sWork, objFont, 1000, objSFmt)
                         g.DrawString(sWork, objFont, Brushes.Black, rb_p1x, rb_p1y - sSize.Height)
 
+                        objPen.Dispose()
                         objPen = New Pen(Color.Black, 1.0F)
                         sWork = "Mhfy"
                         sSize = g.MeasureString(sWork, objFont, 1000, objSFmt)
                         g.DrawString(sWork, objFont, Brushes.Black, rb_p2x, rb_p2y - sSize.Height)
 
+                        objPen.Dispose()
                         objPen = New Pen(Color.Black, 1.0F)
                         sWork = "Qhy"
                         sSize = g.MeasureString(sWork, objFont, 1000, objSFmt)
                         g.DrawString(sWork, objFont, Brushes.Black, rb_p3x, rb_p3y - sSize.Height)
 
 
+                        objPen.Dispose()
                         objPen = New Pen(Color.Red, 1.0F)
 
                         '貫通点1
@@ -690,6 +721,7 @@ Partial Module mdlEGRing
                     If mTeki.nchkNoMp = 0 Then
                         Select Case iH.inH.nSetugou
                             Case 0 To 11
+                                objPen.Dispose()
                                 objPen = New Pen(Color.Blue, 1.75)
                                 Dim rp_p1x, rp_p1y, rp_p2x, rp_p2y, rp_p3x, rp_p3y As Single
                                 rp_p1x = Pos_Left
@@ -707,21 +739,25 @@ Partial Module mdlEGRing
                                 g.FillEllipse(Brushes.Blue, rp_p3x - 2, rp_p3y - 2, 4, 4)
 
                                 '軸部文字
+                                objPen.Dispose()
                                 objPen = New Pen(Color.Black, 1.0F)
                                 sWork = "Mhp"
                                 sSize = g.MeasureString(sWork, objFont, 1000, objSFmt)
                                 g.DrawString(sWork, objFont, Brushes.Black, rp_p1x, rp_p1y - sSize.Height)
 
+                                objPen.Dispose()
                                 objPen = New Pen(Color.Black, 1.0F)
                                 sWork = "Mhfp"
                                 sSize = g.MeasureString(sWork, objFont, 1000, objSFmt)
                                 g.DrawString(sWork, objFont, Brushes.Black, rp_p2x, rp_p2y - sSize.Height)
 
+                                objPen.Dispose()
                                 objPen = New Pen(Color.Black, 1.0F)
                                 sWork = "Qhp"
                                 sSize = g.MeasureString(sWork, objFont, 1000, objSFmt)
                                 g.DrawString(sWork, objFont, Brushes.Black, rp_p3x, rp_p3y - sSize.Height)
 
+                                objPen.Dispose()
                                 objPen = New Pen(Color.Blue, 1.0F)
 
                                 '貫通点1
