@@ -110,7 +110,7 @@ Partial Module mdlEGRing
                             dTD = iH.LB
                             dPR = iH.LBe - iH.Ltw
                             If iH.inH.nchkHybrid = 1 Then
-                                ZsL = (dTD * b_PP ^ 3 - (dTD - iH.tw) * b_PP_2 ^ 3) / (6 * b_PP) * tL * 1000
+                                ZsL = (dTD * b_PP ^ 3 - (dTD - iH.Ltw) * b_PP_2 ^ 3) / (6 * b_PP) * tL * 1000
                             Else
                                 ZsL = (dPR * b_PP ^ 3 - dPR * b_PP_2 ^ 3) / (6 * b_PP) * tL * 1000 + (dTD - dPR) * b_PP ^ 2 / 6 * iH.inH.LFw * 1000
                             End If
@@ -132,7 +132,7 @@ Partial Module mdlEGRing
                             dTD = iH.RB
                             dPR = iH.RBe - iH.Rtw
                             If iH.inH.nchkHybrid = 1 Then
-                                ZsR = (dTD * b_PP ^ 3 - (dTD - iH.tw) * b_PP_2 ^ 3) / (6 * b_PP) * tR * 1000
+                                ZsR = (dTD * b_PP ^ 3 - (dTD - iH.Rtw) * b_PP_2 ^ 3) / (6 * b_PP) * tR * 1000
                             Else
                                 ZsR = (dPR * b_PP ^ 3 - dPR * b_PP_2 ^ 3) / (6 * b_PP) * tR * 1000 + (dTD - dPR) * b_PP ^ 2 / 6 * iH.inH.RFw * 1000
                             End If
