@@ -637,7 +637,7 @@ Partial Module mdlEGRing
                 dMQ1_low = 0
 
             Case 18 To 19
-                dMQB2 = Math.Floor(Math.Abs(0.5 * dW * dHQ - dW * dL0 * dX) * 10) / 10000
+                dMQB2 = Math.Floor(Math.Abs(0.5 * dW * dHQ) * 10) / 10000
                 dMQ1 = Math.Floor(Math.Abs(dW * dX) * 10) / 10000
                 dML2 = 0
                 dMQ2 = 0
