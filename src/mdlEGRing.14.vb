@@ -53,6 +53,7 @@ Partial Module mdlEGRing
         ' FileShare.ReadWrite lets the open succeed while another program still holds the export
         ' open for writing.
         us = New StreamReader(fs, System.Text.Encoding.GetEncoding("shift-jis"))
+        Try
 
         Dim iIDNO_T As Short '通し番号
 
@@ -543,7 +544,7 @@ Partial Module mdlEGRing
                                             Case 32
                                                 .inH.dRHariHaba = Round_2mm(Val(Rs(j)))
                                             Case 33
-                                                If Rs(j) <> "" Then
+                                                If UBound(Rs) >= j AndAlso Rs(j) <> "" Then
                                                     .inH.dJikuForce = Val(Rs(j))
                                                     If .inH.dJikuForce <> 0 Then
                                                         .inH.nchkJikuForce = 1
@@ -653,7 +654,7 @@ Partial Module mdlEGRing
                     mAuto.fErr = True
                 Else
                     Msg = "このファイルはKAP.csvではありません。"
-                    MsgBox(Msg, vbCritical + vbOKCancel + vbQuestion, "KAP.csv読み込み")
+                    MsgBox(Msg, vbCritical + vbOKOnly, "KAP.csv読み込み")
                 End If
             Case 0
                 nRetu = -1
@@ -662,15 +663,17 @@ Partial Module mdlEGRing
                     mAuto.fErr = True
                 Else
                     Msg = "このファイルは有効なKAP.csvではありません。"
-                    MsgBox(Msg, vbCritical + vbOKCancel + vbQuestion, "KAP.csv読み込み")
+                    MsgBox(Msg, vbCritical + vbOKOnly, "KAP.csv読み込み")
                 End If
             Case Else
                 nRetu = 0
         End Select
 
+        Finally
         'ファイルクローズ
         us.Close()
         fs.Close()
+        End Try
         ' Returns 0 on success even when no data row was loaded.
         Return nRetu
     End Function
