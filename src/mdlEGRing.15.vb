@@ -28,6 +28,7 @@ Partial Module mdlEGRing
         ' The header markers are Japanese text, so the file must be decoded as Shift-JIS for them
         ' to match.
         srKAP = New System.IO.StreamReader(fsKAP, System.Text.Encoding.GetEncoding("shift-jis"))
+        Try
 
 
         ' The result stays -1 unless a header row with the beam ID column is found.
@@ -491,9 +492,11 @@ EndRead:
 				Load_KAPRange_csv = 0
 		End Select
 
+        Finally
 		'閉じる
 		srKAP.Close()
         fsKAP.Close()
+        End Try
 
 
     End Function
