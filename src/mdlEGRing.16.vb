@@ -53,6 +53,7 @@ Partial Module mdlEGRing
 
         Dim i As Short, ii As Integer
 
+        Try
         mKAP.strLoadKAP = ""
 
         mRCSV.nLine = 0
@@ -348,19 +349,21 @@ Partial Module mdlEGRing
             Case -2, -1
                 retVal = -1
                 mF = "このファイルはリング補強CSVではありません。"
-                Call MsgBox(mF, MsgBoxStyle.Question + MsgBoxStyle.OkCancel + MsgBoxStyle.Critical, "リング補強CSV書き出し")
+                Call MsgBox(mF, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "リング補強CSV書き出し")
             Case 0
                 retVal = -1
                 mF = "このファイルは有効なリング補強CSVではありません。"
-                Call MsgBox(mF, MsgBoxStyle.Question + MsgBoxStyle.OkCancel + MsgBoxStyle.Critical, "リング補強CSV書き出し")
+                Call MsgBox(mF, MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "リング補強CSV書き出し")
             Case Else
                 retVal = 0
         End Select
 
 
-        ' The streams are closed only when the loop finishes without an exception.
-        sr.Close()
-        fs.Close()
+        ' The streams are closed whether or not an exception occurs.
+        Finally
+            sr.Close()
+            fs.Close()
+        End Try
 
         Load_RINGCSV_csv = retVal
     End Function
