@@ -66,10 +66,10 @@ Partial Module mdlEGRing
                 mTeki.dWarimasiMp = 1.0
             End If
             mTeki.nchkNoMp = Val(ar(17))
-            mTeki.nchkNoWeb = Val(ar(18))
+            If UBound(ar) >= 18 Then mTeki.nchkNoWeb = Val(ar(18))
 
             '[EGR-11] P7.5に1.07を使用する
-            mTeki.nchkP075 = Val(ar(19))
+            If UBound(ar) >= 19 Then mTeki.nchkP075 = Val(ar(19))
         End If
 
         ret = GetPrivateProfileString("MAIN", "KANKYOU", "TTT", sec, sec.Capacity, sFilename)
