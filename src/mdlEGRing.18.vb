@@ -43,7 +43,7 @@ Partial Module mdlEGRing
         arBuf = sBuf.Split("|"c)
         ' The section is applied only when it splits into at least 18 fields. The default "TTT"
         ' yields one field, so a missing key leaves mTeki unchanged. Fields up to index 19 are
-        ' then read.
+        ' then read when present.
         If UBound(arBuf) > 16 Then
             mTeki.nchkFA = Val(arBuf(0))
             mTeki.nchkFB = Val(arBuf(1))
@@ -66,8 +66,8 @@ Partial Module mdlEGRing
             ' not 0.
             If mTeki.dWarimasiMp = 0 Then mTeki.dWarimasiMp = 1
             mTeki.nchkNoMp = Val(arBuf(17))
-            mTeki.nchkNoWeb = Val(arBuf(18))
-            mTeki.nchkP075 = Val(arBuf(19))
+            If UBound(arBuf) > 17 Then mTeki.nchkNoWeb = Val(arBuf(18))
+            If UBound(arBuf) > 18 Then mTeki.nchkP075 = Val(arBuf(19))
         End If
 
         '環境
@@ -428,7 +428,7 @@ Partial Module mdlEGRing
                     .sHoType_3 = arHoType(3)
                     .sHoSetugou_6 = arHoType(4)
                     If .sHoSetugou_6 = "" Then
-                        .sHoSetugou_6 = "大梁/剛-ピン"
+                        .sHoSetugou_6 = "大梁/ピン-ピン"
                     ElseIf .sHoSetugou_6 = "大梁" Then
                         .sHoSetugou_6 = "大梁/剛-剛"
                     ElseIf .sHoSetugou_6 = "小梁" Then
