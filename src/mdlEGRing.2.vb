@@ -334,17 +334,17 @@ Partial Module mdlEGRing
                         ' The comparison is exact equality, so any difference between the entered
                         ' and the computed value, however small, sets the flag that prefixes the
                         ' cell with ★.
-                        If Mh <> outH.mRing(i).OH_dMhl Then bDelta_Mh = 1
-                        If Qh <> outH.mRing(i).OH_dQhl Then bDelta_Qh = 1
-                        If Mhy1 <> outH.mRing(i).OH_dMhy1 Then bDelta_Mhy1 = 1
-                        If Mhy2 <> outH.mRing(i).OH_dMhy2 Then bDelta_Mhy2 = 1
-                        If Qhy1 <> outH.mRing(i).OH_dQhy1 Then bDelta_Qhy1 = 1
-                        If Qhy2 <> outH.mRing(i).OH_dQhy2 Then bDelta_Qhy2 = 1
+                        If Mh <> outH.mRing(i).OH_dMhl Then bDelta_Mh = 1 Else bDelta_Mh = 0
+                        If Qh <> outH.mRing(i).OH_dQhl Then bDelta_Qh = 1 Else bDelta_Qh = 0
+                        If Mhy1 <> outH.mRing(i).OH_dMhy1 Then bDelta_Mhy1 = 1 Else bDelta_Mhy1 = 0
+                        If Mhy2 <> outH.mRing(i).OH_dMhy2 Then bDelta_Mhy2 = 1 Else bDelta_Mhy2 = 0
+                        If Qhy1 <> outH.mRing(i).OH_dQhy1 Then bDelta_Qhy1 = 1 Else bDelta_Qhy1 = 0
+                        If Qhy2 <> outH.mRing(i).OH_dQhy2 Then bDelta_Qhy2 = 1 Else bDelta_Qhy2 = 0
 
-                        If Mhp1 <> outH.mRing(i).OH_dMhp1 Then bDelta_Mhp1 = 1
-                        If Mhp2 <> outH.mRing(i).OH_dMhp2 Then bDelta_Mhp2 = 1
-                        If Qhp1 <> outH.mRing(i).OH_dQhp1 Then bDelta_Qhp1 = 1
-                        If Qhp2 <> outH.mRing(i).OH_dQhp2 Then bDelta_Qhp2 = 1
+                        If Mhp1 <> outH.mRing(i).OH_dMhp1 Then bDelta_Mhp1 = 1 Else bDelta_Mhp1 = 0
+                        If Mhp2 <> outH.mRing(i).OH_dMhp2 Then bDelta_Mhp2 = 1 Else bDelta_Mhp2 = 0
+                        If Qhp1 <> outH.mRing(i).OH_dQhp1 Then bDelta_Qhp1 = 1 Else bDelta_Qhp1 = 0
+                        If Qhp2 <> outH.mRing(i).OH_dQhp2 Then bDelta_Qhp2 = 1 Else bDelta_Qhp2 = 0
 
 
                     Else
