@@ -263,8 +263,8 @@ Partial Module mdlEGRing
                             E = .E * 1000
                             If (Ls - D / 2 <= A1_1) Then
                                 .sMuhoZone = "Ⅱ"
-                                .nMuho_Type3 = fn_nHokyouType(.sMuhoZone, Hokyou_type)
-                            ElseIf (Ls - D / 2 >= A2_1) Then
+                                .nMuho_Type2 = fn_nHokyouType(.sMuhoZone, Hokyou_type)
+                            ElseIf (Ls + D / 2 >= A2_1) Then
                                 .sMuhoZone = "Ⅱ"
                                 .nMuho_Type2 = fn_nHokyouType(.sMuhoZone, Hokyou_type)
                             Else
