@@ -120,7 +120,7 @@ Partial Module mdlEGRing
                             ts1 = iH.LB
                             tw1 = iH.LBe - iH.Ltw
                             If iH.inH.nchkHybrid = 1 Then
-                                Pcore2 = (ts1 * B1 ^ 3 - (ts1 - iH.tw) * H1 ^ 3) / (6.0# * B1) * Fw2 * 1000.0#
+                                Pcore2 = (ts1 * B1 ^ 3 - (ts1 - iH.Ltw) * H1 ^ 3) / (6.0# * B1) * Fw2 * 1000.0#
                             Else
                                 Pcore2 = (tw1 * B1 ^ 3 - tw1 * H1 ^ 3) / (6.0# * B1) * Fw2 * 1000.0# + (ts1 - tw1) * (B1 ^ 2) / 6.0# * (iH.inH.LFw) * 1000.0#
                             End If
@@ -141,7 +141,7 @@ Partial Module mdlEGRing
                             ts1 = iH.RB
                             tw1 = iH.RBe - iH.Rtw
                             If iH.inH.nchkHybrid = 1 Then
-                                Pcore3 = (ts1 * B1 ^ 3 - (ts1 - iH.tw) * H1 ^ 3) / (6.0# * B1) * Fw3 * 1000.0#
+                                Pcore3 = (ts1 * B1 ^ 3 - (ts1 - iH.Rtw) * H1 ^ 3) / (6.0# * B1) * Fw3 * 1000.0#
                             Else
                                 Pcore3 = (tw1 * B1 ^ 3 - tw1 * H1 ^ 3) / (6.0# * B1) * Fw3 * 1000.0# + (ts1 - tw1) * (B1 ^ 2) / 6.0# * (iH.inH.RFw) * 1000.0#
                             End If
@@ -190,7 +190,7 @@ Partial Module mdlEGRing
                 iH.inH.dW1 = Round_2mm(Pcre * iL0)
 
                 ' dW2_Tairyoku is a percentage, so 100 leaves W0 and W1 unscaled.
-                W0 = 8.0# * Qa0 / iH.iL0 * iH.inH.dW2_Tairyoku / 100.0#
+                W0 = 8.0# * Qa0 / (iH.iL0 ^ 2) * iH.inH.dW2_Tairyoku / 100.0#
                 W1 = 4.0# / 3.0# / System.Math.Sqrt(3.0#) / iH.iL0 * iH.h * iH.tw * Mc * iH.inH.dW2_Tairyoku / 100.0#
                 ' dW2 takes the smaller of the two strength values.
                 If W0 < W1 Then

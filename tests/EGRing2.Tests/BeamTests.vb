@@ -105,11 +105,11 @@ Public Class BeamTests
         ' to columns (code 0). The 150 ring fits; the 200 ring's outer 350 + 2 x 13 exceeds the clear
         ' web 374 (RA_NG) and its edge at E 200 - 175 - 13 = 12 lies in the 13 flange (E_NG).
         With mHari(1)
-            Assert.Equal({"H-400x200x8x13", "13", "剛[柱]-剛[柱]", "W3"}, {.inH.sMHariSize, .inH.sMFillet, .inH.sSetugou, .inH.sYouin})
+            Assert.Equal({"H-400x200x8x13", "13", "剛[柱]-剛[柱]", "W2"}, {.inH.sMHariSize, .inH.sMFillet, .inH.sSetugou, .inH.sYouin})
             Assert.Equal(325.0, .inH.MFw)
             Assert.Equal(8.4, .iL0)
-            Assert.Equal(87.82, .w)
-            Assert.Equal(89.11, .inH.dW2, 2)
+            Assert.Equal(42.31, .w)
+            Assert.Equal(42.31, .inH.dW2, 2)
             Assert.Equal({"R1", "150N", "OK"}, {.mRing(1).sRingNo, .mRing(1).sDSizeNSF, .mRing(1).sHantei})
             Assert.Equal({"R2", "200N", "RA_NG E_NG"}, {.mRing(2).sRingNo, .mRing(2).sDSizeNSF, .mRing(2).sHantei})
             Assert.Equal("NG", .sAllHantei)
@@ -118,7 +118,7 @@ Public Class BeamTests
         With mHari(2)
             Assert.Equal({"H-600x200x12x19", "12", "W2"}, {.inH.sMHariSize, .inH.sMFillet, .inH.sYouin})
             Assert.Equal(355.0, .inH.MFw)
-            Assert.Equal(219.4, .w)
+            Assert.Equal(109.89, .w)
             Assert.Equal("OK", .sAllHantei)
         End With
         ' A 450 hole in a deep beam: ring 450N, judged by the rules.
@@ -126,7 +126,7 @@ Public Class BeamTests
         Assert.Equal({"R5", "450N", "OK"}, {mHari(3).mRing(1).sRingNo, mHari(3).mRing(1).sDSizeNSF, mHari(3).mRing(1).sHantei})
         ' The list shows the beams; the ring grid those of the selected (last added) one.
         Assert.Equal({"G1", "G2", "G3"}, Column(f.dgvHari, 2))
-        Assert.Equal("87.82", CStr(f.dgvHari.Rows(0).Cells(7).Value))
+        Assert.Equal("42.31", CStr(f.dgvHari.Rows(0).Cells(7).Value))
         Assert.Equal({"R5"}, Column(f.dgvHRing, 0))
 
         ' 結果一覧: every ring with its verdict.
