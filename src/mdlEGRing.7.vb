@@ -302,7 +302,7 @@ Partial Module mdlEGRing
 							B1 = iH.LB
 							tw1 = iH.LBe - iH.Ltw
 							If iH.inH.nchkHybrid = 1 Then
-								LQ = (B1 * D1 ^ 3 - (B1 - iH.tw) * H1 ^ 3) / (6 * D1) * LFw * 1000
+								LQ = (B1 * D1 ^ 3 - (B1 - iH.Ltw) * H1 ^ 3) / (6 * D1) * LFw * 1000
 							Else
 								LQ = (tw1 * D1 ^ 3 - tw1 * H1 ^ 3) / (6 * D1) * LFw * 1000 + (B1 - tw1) * D1 ^ 2 / 6 * iH.inH.LFw * 1000
 							End If
@@ -323,7 +323,7 @@ Partial Module mdlEGRing
 							B1 = iH.RB
 							tw1 = iH.RBe - iH.Rtw
 							If iH.inH.nchkHybrid = 1 Then
-								RQ = (B1 * D1 ^ 3 - (B1 - iH.tw) * H1 ^ 3) / (6 * D1) * RFw * 1000
+								RQ = (B1 * D1 ^ 3 - (B1 - iH.Rtw) * H1 ^ 3) / (6 * D1) * RFw * 1000
 							Else
 								RQ = (tw1 * D1 ^ 3 - tw1 * H1 ^ 3) / (6 * D1) * RFw * 1000 + (B1 - tw1) * D1 ^ 2 / 6 * iH.inH.RFw * 1000
 							End If
@@ -1146,10 +1146,10 @@ Partial Module mdlEGRing
 			
 			' Only these flags decide whether a type is usable on size, fit and clearance. JJ, N
 			' and RT results appear in the verdict text but do not enter v or y.
-			If nnH_NG(0) + nnP_NG(0) + nnDD_NG(0) + nnRA_NG(0) + nnHF_OK(0) + nnE_NG(0) + nnLH_NG(0) > 0 Then
+			If nnH_NG(0) + nnP_NG(0) + nnDD_NG(0) + nnRA_NG(0) + nnHF_NG(0) + nnE_NG(0) + nnLH_NG(0) > 0 Then
 				v = 1
 			End If
-			If nnH_NG(1) + nnP_NG(1) + nnDD_NG(1) + nnRA_NG(1) + nnHF_OK(1) + nnE_NG(1) + nnLH_NG(1) > 0 Then
+			If nnH_NG(1) + nnP_NG(1) + nnDD_NG(1) + nnRA_NG(1) + nnHF_NG(1) + nnE_NG(1) + nnLH_NG(1) > 0 Then
 				y = 1
 			End If
 			
