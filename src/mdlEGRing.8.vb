@@ -72,7 +72,7 @@ Partial Module mdlEGRing
 
         'R2.4.20
         Dim a() As Short
-        For i As Short = 2 To iH.nRing
+        For i As Short = 1 To iH.nRing
             iH.mRing(i).sHantei = ""
         Next
         'R3.6.18
