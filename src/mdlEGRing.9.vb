@@ -95,6 +95,7 @@ Partial Module mdlEGRing
                             If .J06_E_NG <> "OK" And .J06_E_NG <> "-" Then
                                 .fIdouJudge = 3                 '袖内側ｷｰ無し
                             End If
+                        End If
 
                             ' N sizes map to odd zone numbers and S sizes map to the next even
                             ' number. The slip surface branch below depends on this by reading
@@ -168,6 +169,7 @@ Partial Module mdlEGRing
                                     nDsizeNs = 1
                             End Select
 
+                        If .fIdouJudge <> 0 Then
                             With mHari(i).mZone(nDsizeNs)
                                 ' When all four main tolerances are zero, the zone has no
                                 ' tolerances. A ring without a key (3) is reduced to a
@@ -321,10 +323,14 @@ Partial Module mdlEGRing
                             If .fIdouJudge_S <> 0 Then
                                 ' For an N size, this reads the S zone of the same nominal size,
                                 ' using the odd/even zone numbering above.
+                                E1 = mHari(i).mZone(nDsizeNs).dE1 * 1000
+                                E2 = mHari(i).mZone(nDsizeNs).dE2 * 1000
+                                sE1 = mHari(i).mZone(nDsizeNs).dsE1 * 1000
+                                sE2 = mHari(i).mZone(nDsizeNs).dsE2 * 1000
                                 With mHari(i).mZone(nDsizeNs + 1)
                                     ' When this zone has no tolerances, the verdict becomes 2
-                                    ' (vertical only). The Lh and E bounds are not reloaded in
-                                    ' that case.
+                                    ' (vertical only). The Lh bounds are not reloaded in
+                                    ' that case, and the E bounds stay those of this ring's own zone.
                                     If .dLh1 = 0# And .dLh2 = 0# And .dE1 = 0# And .dE2 = 0# Then
                                         mHari(i).mRing(j).fIdouJudge_S = 2       'NGの裕度がないもの
                                     Else
