@@ -631,7 +631,7 @@ System.Diagnostics.Process.Start(sAppPath & "Manual2.pdf")
             '最後に追加
             target = 0
             For i As Integer = 1 To mMuhokyou.nMu
-                If mMuhokyou.mMuList(i).sMuSign & mMuhokyou.mMuList(i).sMuFL = sMuSign & sMuFL Then
+                If mMuhokyou.mMuList(i).sMuSign = sMuSign AndAlso mMuhokyou.mMuList(i).sMuFL = sMuFL Then
                     target = 1
                     Exit For
                 End If

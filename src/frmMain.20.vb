@@ -36,7 +36,7 @@ Partial Public Class frmMain
 
             bExist = 0
             For k As Integer = 1 To mMuhokyou.nMu
-                If (mMuhokyou.mMuList(k).sMuSign & mMuhokyou.mMuList(k).sMuFL) = (sWord & sFL) Then
+                If mMuhokyou.mMuList(k).sMuSign = sWord AndAlso mMuhokyou.mMuList(k).sMuFL = sFL Then
                     bExist = 1
                     Exit For
                 End If

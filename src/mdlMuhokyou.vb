@@ -18,7 +18,7 @@ Module mdlMuhokyou
 
             ht = 0
             For m = 1 To mMuhokyou.nMu
-                If strHariSign & strHariFL = mMuhokyou.mMuList(m).sMuSign & mMuhokyou.mMuList(m).sMuFL Then
+                If strHariSign = mMuhokyou.mMuList(m).sMuSign AndAlso strHariFL = mMuhokyou.mMuList(m).sMuFL Then
                     ht = m
                     ' The first match wins, so a later entry with the same sign and floor is never
                     ' used.
