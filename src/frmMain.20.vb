@@ -323,6 +323,7 @@ Partial Public Class frmMain
         Dim cDT As DateTime = DateTime.Now
         ' False truncates any existing file. Text is written as Shift_JIS.
         Dim sw As New System.IO.StreamWriter(sRingCSVFilaname, False, System.Text.Encoding.GetEncoding("shift_jis"))
+        Try
         Dim i As Short
         'RINGCSV内のLINE数
         For aline As Integer = 1 To mRCSV.nLine - 1
@@ -334,7 +335,9 @@ Partial Public Class frmMain
             sWork = sWork & Chr(34)
             sw.Write(sWork & vbCrLf)
         Next
+        Finally
         sw.Close()
+        End Try
     End Sub
 
 

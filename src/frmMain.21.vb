@@ -19,6 +19,7 @@ Partial Public Class frmMain
         ' replaced. It is encoded as Shift_JIS so the Japanese header text is written in that
         ' encoding.
         Dim swText As New System.IO.StreamWriter(sRingCSVFilaname, False, System.Text.Encoding.GetEncoding("shift_jis"))
+        Try
 
         sData = "//2019.04.05 （株）lorvolor  物件名=RINGCSV連携試験工事"
         swText.Write(sData & vbCrLf)
@@ -238,7 +239,9 @@ Partial Public Class frmMain
         ' This is called while the writer is still open, so the document path is recorded before
         ' the file is closed.
         Call Set_RingCSV_DocPath(sRingCSVFilaname)
+        Finally
         swText.Close()
+        End Try
     End Sub
 
     ''' <summary>

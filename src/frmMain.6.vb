@@ -117,6 +117,7 @@ Partial Public Class frmMain
         ' Append is False, so an existing file is overwritten from the start. The file is encoded
         ' in Shift-JIS.
         Dim sw As New System.IO.StreamWriter(sCSVFilaname, False, System.Text.Encoding.GetEncoding("shift_jis"))
+        Try
         Dim sLoadKAP As String = mKAP.strLoadKAP
 
         '---ヘッダ
@@ -359,7 +360,9 @@ Partial Public Class frmMain
         ' タイトル設定
         Call Set_Title()
 
+        Finally
         sw.Close()
+        End Try
 
     End Function
 
@@ -369,6 +372,7 @@ Partial Public Class frmMain
     Private Sub WriteKAP_csv(ByVal sCSVFilaname As String)
 
         Dim sw As New System.IO.StreamWriter(sCSVFilaname, False, System.Text.Encoding.GetEncoding("shift_jis"))
+        Try
         Dim sLoadKAP As String = mKAP.strLoadKAP
         '---ヘッダ
         mKAP.strLoadKAP = mKAP.strLoadKAP & "01_リングNO,"
@@ -600,7 +604,9 @@ Partial Public Class frmMain
         ' タイトル設定
         Call Set_Title()
 
+        Finally
         sw.Close()
+        End Try
 
     End Sub
 
