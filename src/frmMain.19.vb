@@ -135,7 +135,7 @@ Partial Public Class frmMain
                 Case "PRINT"
                     PagePrintController.Print_Pages(PrintDocument1)
                     sTmp = "印刷が終了しました。"
-                    MsgBox(sTmp, MsgBoxStyle.OkCancel Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "印刷")
+                    MsgBox(sTmp, MsgBoxStyle.OkCancel Or MsgBoxStyle.Question, "印刷")
                 Case "PREVIEW"
                     dlgPrintPreview.ShowDialog()
             End Select
@@ -303,7 +303,7 @@ Partial Public Class frmMain
 
         If mDoc.fEdit Then
             sTmp = "現在作業中のデータは保存されていません。" & vbCr & "よろしいですか？"
-            iRet = MsgBox(sTmp, MsgBoxStyle.OkCancel Or MsgBoxStyle.Critical Or MsgBoxStyle.Question, "新規")
+            iRet = MsgBox(sTmp, MsgBoxStyle.OkCancel Or MsgBoxStyle.Question, "新規")
             ' 1 is the OK result of MsgBox. Anything else keeps the unsaved data.
             If iRet = 1 Then
             Else
