@@ -621,12 +621,14 @@ Partial Public Class frmInpHari
                                 'Right 0. Pin2, Gus1（初期値）
                                 i2 = cmbRTan.SelectedIndex
                                 If (i2 = 0) Then iH.inH.nSetugou = 4
+                                If (i2 = 1) Then iH.inH.nSetugou = 5
                             Case 1
                                 'Left 梁(1)，柱(0)
                                 'Right 梁(1)，柱(0)
                                 'Right 0. Pin2, Gus1（初期値）
                                 i3 = cmbRTan.SelectedIndex
                                 If (i3 = 0) Then iH.inH.nSetugou = 6
+                                If (i3 = 1) Then iH.inH.nSetugou = 7
                         End Select
                     Case 3
                         'ピ・・/・梁・柱
