@@ -384,8 +384,8 @@ Public Class frmCheck
                     y2 = yBottom
                     y3 = yTop + .tf * wS
                     y4 = yBottom - .tf * wS
-                    x1 = xRight - .inH.iL1 / 1000 / 2 * wS
-                    x2 = xRight + .inH.iL1 / 1000 / 2 * wS
+                    x1 = xRight - .inH.iL2 / 1000 / 2 * wS
+                    x2 = xRight + .inH.iL2 / 1000 / 2 * wS
                     x3 = xRight - .tw / 2 * wS
                     x4 = xRight + .tw / 2 * wS
                     hGra.DrawLine(myPen5, x1, y1, x2, y1)
@@ -406,8 +406,8 @@ Public Class frmCheck
                     y2 = yBottom + (yBottom - yTop) * 0.2
                     y3 = yTop + (.tf + 0.02) * wS
                     y4 = y2 - (.tf + 0.02) * wS
-                    x1 = xRight - .inH.iL1 / 1000 / 2 * wS
-                    x2 = xRight + .inH.iL1 / 1000 / 2 * wS
+                    x1 = xRight - .inH.iL2 / 1000 / 2 * wS
+                    x2 = xRight + .inH.iL2 / 1000 / 2 * wS
                     x3 = xRight - (.tw / 2 + 0.005) * wS
                     x4 = xRight + (.tw / 2 + 0.005) * wS
                     hGra.DrawLine(myPen5, x1, y1, x2, y1)
@@ -676,7 +676,7 @@ Public Class frmCheck
                     yC = y1 - fontS
                     hGra.DrawString(S, hFonts, Brushes.Black, xC, yC)
 
-                    If .inH.iL8 > 0 Then
+                    If .inH.fRSetuType = 0 And .inH.iL8 > 0 Then
                         ' Right-end dimensions chain leftward from the previous mark, mirroring
                         ' the left end.
                         x2 = x1
