@@ -504,7 +504,7 @@ Partial Public Class frmMain
             ' A page holds at most 39 ring rows and only whole beams, so a beam is never split
             ' across pages. With beams of 20, 15 and 6 rings, 20+15=35 fits but 41 does not, so k
             ' stops at the second beam and the third one starts the next page.
-            If nys + mHari(i).nRing <= 39 Then
+            If nys + mHari(i).nRing <= 39 OrElse i = mPrin.NowNo Then
                 nys = nys + mHari(i).nRing
             Else
                 k = i - 1
