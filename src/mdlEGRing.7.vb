@@ -440,7 +440,7 @@ Partial Module mdlEGRing
 				iR.OH_dMhy1 = 0 : iR.OH_dQhy1 = 0 : iR.OH_dMhy2 = 0 : iR.OH_dQhy2 = 0
 				iR.OH_dMhp1 = 0 : iR.OH_dQhp1 = 0 : iR.OH_dMhp2 = 0 : iR.OH_dQhp2 = 0
 			Case 18, 19
-				iR.OH_dMhl = Math.Floor(Math.Abs(0.5 * MR * Mh_L2 - MR * QR * Mh_L) * 10) / 10000    '固定側モーメント
+				iR.OH_dMhl = Math.Floor(Math.Abs(0.5 * MR * Mh_L2) * 10) / 10000    '固定側モーメント
 				iR.OH_dQhl = Math.Floor(Math.Abs(MR * Mh_L) * 10) / 10000
 				iR.OH_dMhy1 = 0 : iR.OH_dQhy1 = 0 : iR.OH_dMhy2 = 0 : iR.OH_dQhy2 = 0
 				iR.OH_dMhp1 = 0 : iR.OH_dQhp1 = 0 : iR.OH_dMhp2 = 0 : iR.OH_dQhp2 = 0
