@@ -572,20 +572,17 @@ Partial Public Class frmMain
                     uQr1 = mHari(i).mRing(j).inpQhp1
                     uQr2 = mHari(i).mRing(j).inpQhp2
                     ' Each flag turns on when the entered value differs from the calculated OH_
-                    ' value, and it marks that column for the underlined font. Flags are cleared
-                    ' only in the Else branch. Within a run of input-stress rings, a flag raised
-                    ' by one ring therefore stays on for the following ones until a ring with
-                    ' calculated stresses clears it.
-                    If uRi <> mHari(i).mRing(j).OH_dMhl Then MR0 = 1
-                    If uQi <> mHari(i).mRing(j).OH_dQhl Then MR1 = 1
-                    If uMi1 <> mHari(i).mRing(j).OH_dMhy1 Then MR2 = 1
-                    If uMi2 <> mHari(i).mRing(j).OH_dMhy2 Then MR3 = 1
-                    If uQi1 <> mHari(i).mRing(j).OH_dQhy1 Then MR4 = 1
-                    If uQi2 <> mHari(i).mRing(j).OH_dQhy2 Then MR5 = 1
-                    If uRr1 <> mHari(i).mRing(j).OH_dMhp1 Then MR6 = 1
-                    If uRr2 <> mHari(i).mRing(j).OH_dMhp2 Then MR7 = 1
-                    If uQr1 <> mHari(i).mRing(j).OH_dQhp1 Then MR8 = 1
-                    If uQr2 <> mHari(i).mRing(j).OH_dQhp2 Then MR9 = 1
+                    ' value, and it marks that column for the underlined font; otherwise it is off.
+                    If uRi <> mHari(i).mRing(j).OH_dMhl Then MR0 = 1 Else MR0 = 0
+                    If uQi <> mHari(i).mRing(j).OH_dQhl Then MR1 = 1 Else MR1 = 0
+                    If uMi1 <> mHari(i).mRing(j).OH_dMhy1 Then MR2 = 1 Else MR2 = 0
+                    If uMi2 <> mHari(i).mRing(j).OH_dMhy2 Then MR3 = 1 Else MR3 = 0
+                    If uQi1 <> mHari(i).mRing(j).OH_dQhy1 Then MR4 = 1 Else MR4 = 0
+                    If uQi2 <> mHari(i).mRing(j).OH_dQhy2 Then MR5 = 1 Else MR5 = 0
+                    If uRr1 <> mHari(i).mRing(j).OH_dMhp1 Then MR6 = 1 Else MR6 = 0
+                    If uRr2 <> mHari(i).mRing(j).OH_dMhp2 Then MR7 = 1 Else MR7 = 0
+                    If uQr1 <> mHari(i).mRing(j).OH_dQhp1 Then MR8 = 1 Else MR8 = 0
+                    If uQr2 <> mHari(i).mRing(j).OH_dQhp2 Then MR9 = 1 Else MR9 = 0
                 Else
 
                     uRi = mHari(i).mRing(j).OH_dMhl
