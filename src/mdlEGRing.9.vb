@@ -62,7 +62,7 @@ Partial Module mdlEGRing
                             ' same result.
                             If .J01_DD_NG = "DD_NG" Then
                                 .fIdouJudge = 0
-                            ElseIf .J02_HFT_NG = "HFT_NG" Then
+                            ElseIf .J02_HFT_NG = "NG" Then
                                 .fIdouJudge = 0
                             ElseIf .J03_RA_NG = "RA_NG" Then
                                 .fIdouJudge = 0
