@@ -218,6 +218,7 @@ Public Class BeamTests
         Dim reopen = Function(syubetu As Short, n As Short) As String()
                          mHari(1).inH.indexSyubetu = syubetu
                          mHari(1).inH.nSetugou = n
+                         mHari(1).inH.nchkW5 = 1
                          Dim r As String() = Nothing
                          Using m As New Modal
                              m.Add(Of frmInpHari)(Sub(d)
@@ -238,10 +239,25 @@ Public Class BeamTests
             Assert.Equal({"大梁", joint(n \ 4)}, {r(0), r(1)})
             Assert.EndsWith(r(2), ends(0))
             Assert.EndsWith(r(3), ends(1))
+            ' W5 (checked at each opening, as KAP beams come in) stays with a fixed end; ピン-ピン drops it.
+            Assert.Equal(If(n < 12, 1S, 0S), mHari(1).inH.nchkW5)
+            If n >= 12 Then Assert.Equal({"W3", "17.56"}, {mHari(1).inH.sYouin, CStr(mHari(1).w)})
         Next
-        ' 小梁 offers no pin end on a column (codes 5, 7, 9, 11).
-        For Each n As Short In {0, 1, 2, 3, 4, 6, 8, 10, 12, 13, 14, 15}
+        ' 小梁: codes 0-15 as for 大梁.
+        For n As Short = 0 To 15
             Assert.Equal({"小梁", joint(n \ 4)}, reopen(1, n).Take(2).ToArray())
+        Next
+        ' 小梁 ピン-剛 (8) and 剛-ピン (4) with the pin end put on a column in its combo: 9 and 5.
+        For Each c As Short() In {New Short() {8, 9}, New Short() {4, 5}}
+            mHari(1).inH.nSetugou = c(0)
+            Using m As New Modal
+                m.Add(Of frmInpHari)(Sub(d)
+                                         If c(0) = 8 Then d.cmbLTan.SelectedIndex = 1 Else d.cmbRTan.SelectedIndex = 1
+                                         d.OK_Button.PerformClick()
+                                     End Sub)
+                f.tsbHariEdit.PerformClick()
+            End Using
+            Assert.Equal(c(1), mHari(1).inH.nSetugou)
         Next
         ' 片持ち: 16/17 supported on the left, 18/19 on the right.
         For n As Short = 16 To 19
@@ -249,6 +265,61 @@ Public Class BeamTests
             Assert.Equal({"片持ち梁", If(n < 18, "片持ち（左支持）", "片持ち（右支持）")}, {r(0), r(1)})
             Assert.Equal(If(n Mod 2 = 0, "[柱]", "[梁]"), If(n < 18, r(2), r(3)))
         Next
+    End Sub
+
+    ' A hybrid beam whose left end (BH-600x200x19x17, 1000 long) has a thicker web than its centre:
+    ' the end, taken with its own web, is the stronger section for W3, the 350S zone and the ring.
+    <Fact>
+    Public Sub A_hybrid_beams_end_section_is_taken_with_its_own_web()
+        Dim f = Start_With("R1,1,2F,G1,H-600x200x11x17,1,8000,800,150,300")
+        Using m As New Modal
+            m.Add(Of frmInpHari)(Sub(d)
+                                     d.chkHybrid.Checked = True
+                                     d.chkLTan.Checked = True
+                                     m.Add(Of dlgSizeH)(Sub(s)
+                                                            s.tabSizeType.SelectedIndex = 0
+                                                            s.nudBLD_D.Value = 600
+                                                            s.nudBLD_B.Value = 200
+                                                            s.nudBLD_tw.Value = 19
+                                                            s.nudBLD_tf.Value = 17
+                                                            s.OK_Button.PerformClick()
+                                                        End Sub)
+                                     d.btnLSel.PerformClick()
+                                     d.cmbLFw.SelectedItem = "325"
+                                     d.cmbLFf.SelectedItem = "325"
+                                     d.nudL5.Value = 1000
+                                     d.OK_Button.PerformClick()
+                                 End Sub)
+            f.tsbHariEdit.PerformClick()
+        End Using
+        With mHari(1)
+            Assert.Equal("BH-600x200x19x17", .inH.sLHariSize)
+            Assert.Equal(488.17, .inH.dW3)
+            Assert.Equal(0S, .mZone(16).nNG)
+            Assert.Equal(0.7905, .mRing(1).OH_dMhy1)
+        End With
+    End Sub
+
+    ' A cantilever supported on the right (2.7 m, W2 27.47 kN/m): a hole 1500 from the free end
+    ' carries w·x²/2 = 30.9 kN·m, and the 100N zone reaches 2400.
+    <Fact>
+    Public Sub A_cantilever_supported_on_the_right_is_loaded_from_its_free_end()
+        Dim f = Start_With("R1,1,2F,G1,H-300x150x6.5x9,6,3000,1500,100,150")
+        Using m As New Modal
+            m.Add(Of frmInpHari)(Sub(d)
+                                     d.cmbSyubetu.SelectedIndex = 2            ' 片持ち梁
+                                     d.cmbSetugou.SelectedIndex = 1            ' 片持ち（右支持）
+                                     d.chkW1.Checked = False
+                                     d.chkW3.Checked = False
+                                     d.OK_Button.PerformClick()
+                                 End Sub)
+            f.tsbHariEdit.PerformClick()
+        End Using
+        With mHari(1)
+            Assert.Equal({"18", "W2", "27.47"}, {CStr(.inH.nSetugou), .inH.sYouin, CStr(.w)})
+            Assert.Equal(0.0309, .mRing(1).OH_dMhl)
+            Assert.Equal(2.4, .mZone(1).dLh2)
+        End With
     End Sub
 
 End Class
