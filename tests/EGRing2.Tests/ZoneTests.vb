@@ -123,4 +123,25 @@ Public Class ZoneTests
         Assert.DoesNotContain("D_NA", CStr(mHari(1).mRing(2).sMuho_NG))
     End Sub
 
+    ' G1 12F and G11 2F are two classification rows, and each beam takes its own.
+    <Fact>
+    Public Sub Signs_and_floors_that_join_alike_are_classified_apart()
+        Dim rows As New List(Of String)
+        For Each b In {"1,12F,G1,H-600x200x11x17", "2,2F,G11,H-600x200x11x17"}
+            rows.Add("R1," & b & ",1,8000,1000,150,250") : rows.Add("R2," & b & ",1,8000,4000,150,250")
+        Next
+        Dim f = Start_With(rows.ToArray())
+        Assert.Equal({"G1 12F", "G11 2F"}, Classify(f, "A"))
+        Assert.Equal({"Ⅲ2 Ⅰ0", "0 0"}, {Judged(1), Judged(2)})
+    End Sub
+
+    ' Pinned at both ends (KAP joint 4): a ring whose left edge reaches the left end zone, and one
+    ' whose right edge reaches the right end zone, are both in zone Ⅱ.
+    <Fact>
+    Public Sub A_pinned_beam_has_an_end_zone_at_each_side()
+        Dim f = Start_With("R1,1,2F,G1,H-600x200x11x17,4,8000,2450,150,250", "R2,1,2F,G1,H-600x200x11x17,4,8000,5550,150,250")
+        Classify(f, "A")
+        Assert.Equal("Ⅱ1 Ⅱ1", Judged(1))
+    End Sub
+
 End Class
