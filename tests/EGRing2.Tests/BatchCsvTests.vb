@@ -69,6 +69,20 @@ Public Class BatchCsvTests
         Menu_File(f.tsmEGExport, Path.Combine(d, "eg.csv"), msg:=AddressOf said.Add)
         Menu_File(f.tsmSaveKAP, Path.Combine(d, "saved.csv"), msg:=AddressOf said.Add)
         Assert.Equal({"EG.csvを書き出しました。", "別名で保存しました。"}, said.ToArray())
+        ' A csv another program holds open: the message, no written message, the file as it was.
+        Dim held = Path.Combine(d, "held.csv")
+        File.WriteAllText(held, "old")
+        Using New FileStream(held, FileMode.Open, FileAccess.Read, FileShare.Read)
+            Using m As New Modal
+                m.AddFile(held)
+                m.AddMsg()
+                m.AddMsg(AddressOf said.Add)
+                f.tsmEGExport.PerformClick()
+            End Using
+        End Using
+        Assert.Equal(3, said.Count)
+        Assert.StartsWith("ファイルの入出力でエラーが発生しました。", said(2))
+        Assert.Equal("old", File.ReadAllText(held))
 
         ' The KAP header, then the column row: the columns left of the ring number, then EG's own.
         Dim eg = Lines(Path.Combine(d, "eg.csv"))
@@ -82,16 +96,22 @@ Public Class BatchCsvTests
         Assert.EndsWith(",34_軸力梁,物件名,テスト,kap_data", saved(2))
         ' Joint codes as the readers take them: 1 both ends joined, 2 left joint.
         Assert.Equal({"1", "1", "2"}, saved.Skip(3).Select(Function(l) l.Split(","c)(17)).ToArray())
+        ' It reads back the same beams, as does the KAP csv with its rows ending before the (blank)
+        ' axial force column.
         Dim source = mHari
-        f = Start()
-        Menu_File(f.tsmKAPImport, Path.Combine(d, "saved.csv"), scope:=True)
-        Assert.Equal(2S, nHari)
-        For h = 1 To nHari
-            For Each fi In GetType(inpH).GetFields()
-                Assert.True(CStr(fi.GetValue(source(h).inH)) = CStr(fi.GetValue(mHari(h).inH)), "beam " & h & " " & fi.Name)
+        Dim cut = Path.Combine(d, "cut.csv")
+        File.WriteAllText(cut, String.Join(vbCrLf, Lines(Kap(d)).Select(Function(l, i) If(i < 3, l, l.TrimEnd(","c)))) & vbCrLf, SJIS)
+        For Each read In {cut, Path.Combine(d, "saved.csv")}
+            f = Start()
+            Menu_File(f.tsmKAPImport, read, scope:=True)
+            Assert.Equal(2S, nHari)
+            For h = 1 To nHari
+                For Each fi In GetType(inpH).GetFields()
+                    Assert.True(CStr(fi.GetValue(source(h).inH)) = CStr(fi.GetValue(mHari(h).inH)), read & " beam " & h & " " & fi.Name)
+                Next
+                Assert.Equal(source(h).mRing.Skip(1).Select(Function(r) r.sRingNo & r.Lh & r.d & r.E & r.sHantei),
+                             mHari(h).mRing.Skip(1).Select(Function(r) r.sRingNo & r.Lh & r.d & r.E & r.sHantei))
             Next
-            Assert.Equal(source(h).mRing.Skip(1).Select(Function(r) r.sRingNo & r.Lh & r.d & r.E & r.sHantei),
-                         mHari(h).mRing.Skip(1).Select(Function(r) r.sRingNo & r.Lh & r.d & r.E & r.sHantei))
         Next
 
         ' A beam without end sizes opens in the beam dialog and is checked with its main size there.

@@ -93,6 +93,14 @@ Public Class EgdSettingsTests
         Differences(opened, mHari, "mHari", found)
         Assert.Empty(found)
         Assert.Equal("NG", mHari(2).sAllHantei)
+
+        ' A TEKIYOU line of 18 fields, without the last two settings, opens with those it has.
+        Dim egd = Path.Combine(d, "two.egd")
+        File.WriteAllText(egd, String.Join(vbCrLf, File.ReadAllLines(egd, SJIS).Select(
+            Function(l) If(l.StartsWith("TEKIYOU="), String.Join("|", l.Split("|"c).Take(18)), l))) & vbCrLf, SJIS)
+        f = Start()
+        Menu_File(f.tsmOpen, egd, scope:=True)
+        Assert.Equal({"Round trip", "2", "1"}, {f.txtProject.Text, CStr(nHari), CStr(mTeki.nchkNoMp)})
     End Sub
 
     ' 環境設定 (zone pitch) and 適用範囲 (largest hole, the beams recalculated with it);
