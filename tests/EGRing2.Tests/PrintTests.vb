@@ -18,6 +18,30 @@ Public Class PrintTests
         Return If(p, {}).Select(Function(i) New Drawing.Bitmap(i.Image)).ToArray()
     End Function
 
+    ' 印刷 → dlgPrintList with only the sections given checked → Preview: the preview's page text
+    ' ("1 / n") once it has rendered the report, and its pages; the preview is then closed.
+    Private Shared Function Previewed(f As frmMain, sections As Func(Of dlgPrintList, CheckBox()), Optional ByRef pages As Drawing.Bitmap() = Nothing) As String
+        Dim pageText As String = Nothing, preview As Drawing.Bitmap() = Nothing
+        Using m As New Modal
+            m.Add(Of dlgPrintList)(Sub(d)
+                                       For Each c In {d.chkPHyousi, d.chkPHousin, d.chkPKubun, d.chkPSuuryou, d.chkPKentou, d.chkPNGList, d.chkPTeian, d.chkPKeisan}
+                                           c.Checked = sections(d).Contains(c)
+                                       Next
+                                       d.Preview_Button.PerformClick()
+                                   End Sub)
+            m.AddPrint()
+            m.Add(Function(p) TypeOf p Is frmPrintPreview AndAlso DirectCast(p, frmPrintPreview).tslPage.Text <> "",
+                  Sub(p)
+                      pageText = DirectCast(p, frmPrintPreview).tslPage.Text
+                      preview = Shown(DirectCast(p, frmPrintPreview).ExPrintPreviewControl)
+                      DirectCast(p, frmPrintPreview).tsbClose.PerformClick()
+                  End Sub)
+            f.tsmPrint.PerformClick()
+        End Using
+        pages = preview
+        Return pageText
+    End Function
+
     ' The PDF that CUPS-PDF writes for the job printed since (the newest one, once it is complete)
     ' has the preview's pages: as many, each of its shape, drawn to its edges. The PDF is deleted.
     Private Shared Sub Printed_As(preview As Drawing.Bitmap(), since As Date)
@@ -69,25 +93,8 @@ Public Class PrintTests
         ' beam, 計算書.
         Dim n = 1 + 4 + 1 + 1 + 1 + nNGBeams + 1
 
-        Dim pageText As String = Nothing, preview As Drawing.Bitmap() = Nothing
-        Using m As New Modal
-            m.Add(Of dlgPrintList)(Sub(d)
-                                       For Each c In {d.chkPHyousi, d.chkPHousin, d.chkPSuuryou, d.chkPKentou, d.chkPNGList, d.chkPTeian, d.chkPKeisan}
-                                           c.Checked = True
-                                       Next
-                                       d.Preview_Button.PerformClick()
-                                   End Sub)
-            m.AddPrint()
-            ' The preview, once it has rendered the report.
-            m.Add(Function(p) TypeOf p Is frmPrintPreview AndAlso DirectCast(p, frmPrintPreview).tslPage.Text <> "",
-                  Sub(p)
-                      pageText = DirectCast(p, frmPrintPreview).tslPage.Text
-                      preview = Shown(DirectCast(p, frmPrintPreview).ExPrintPreviewControl)
-                      DirectCast(p, frmPrintPreview).tsbClose.PerformClick()
-                  End Sub)
-            f.tsmPrint.PerformClick()
-        End Using
-        Assert.Equal("1 / " & n, pageText)
+        Dim preview As Drawing.Bitmap() = Nothing
+        Assert.Equal("1 / " & n, Previewed(f, Function(d) {d.chkPHyousi, d.chkPHousin, d.chkPSuuryou, d.chkPKentou, d.chkPNGList, d.chkPTeian, d.chkPKeisan}, preview))
         Assert.Equal(CShort(n), mPrin.MaxPageNo)
         ' The NG list flags exactly the kinds the rings fail.
         Dim failed = mHari.Skip(1).SelectMany(Function(h) h.mRing.Skip(1).Take(h.nRing)).SelectMany(Function(r) r.sHantei.Split(" "c)).Where(Function(s) s.EndsWith("_NG")).Distinct()
@@ -105,6 +112,19 @@ Public Class PrintTests
         End Using
         Assert.Equal({"印刷が終了しました。"}, said.ToArray())
         Printed_As(preview, since)
+
+        ' 検討書 alone: beams of 7, 10, 10, 10 and 2 rings take 40 rows (a beam takes at least 3), one
+        ' more than a page holds, so the last beam starts a second page.
+        Dim rows As New List(Of String)
+        For Each b In {"1,G1,7", "2,G2,10", "3,G3,10", "4,G4,10", "5,G5,2"}
+            Dim v = b.Split(","c)
+            For i = 0 To CInt(v(2)) - 1
+                rows.Add(rows.Count + 1 & ",B00" & v(0) & ",2FL," & v(1) & ",H-500x200x10x16,1,12000," & (300 + 500 * i) & ",100,250")
+            Next
+        Next
+        f = Start_With(rows.ToArray())
+        Assert.Equal("1 / 2", Previewed(f, Function(d) {d.chkPKentou}))
+        Assert.Equal(2S, mPrin.MaxPageNo)
     End Sub
 
     ' The ring detail's 印刷 (frmShowRing → frmPrintMQView): the checked rings, three a page.
