@@ -1,4 +1,0 @@
-Partial Class frmInpHari
-    Inherits System.Windows.Forms.Form
-
-End Class
