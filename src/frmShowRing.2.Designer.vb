@@ -1,4 +1,0 @@
-Partial Class frmShowRing
-    Inherits System.Windows.Forms.Form
-
-End Class
