@@ -57,7 +57,7 @@ Public Class dlgKankyou
         ' has an effect only then.
         chkProviso.Enabled = (mKankyou.nOptionON = 1)
         txtZonePitch.Text = CStr(mKankyou.nZonePitch)
-        ' 1 to 4 fix the ring strength (mdlEGRing.11); any other value keeps the table values.
+        ' 1 to 4 fix the ring strength (mdlEGRing.CalcZone.vb); any other value keeps the table values.
         Select Case mKankyou.nOptionRingF
             Case 1 To 4
                 cmbRingF.SelectedIndex = mKankyou.nOptionRingF

@@ -315,7 +315,7 @@ Partial Module mdlEGRing
 	End Function
 
 	''' <summary>
-	''' Reads back what Save_ini (frmMain.3.vb) and frmAbout write to EG_Ring2.ini. Missing keys get
+	''' Reads back what Save_ini (frmMain.ShowHari.vb) and frmAbout write to EG_Ring2.ini. Missing keys get
 	''' the defaults of a first start ([TEKI]: those of dlgTekiyou's Set_Default).
 	''' </summary>
 	Public Sub Load_Ini()
