@@ -91,8 +91,9 @@ Partial Module mdlEGRing
                 QgBuf(3) = iR.OE_Mhl
         End Select
 
-        ' A zero peak, including one left by any nSetugou outside 0 to 19, becomes 1.0 so the
-        ' scale below never divides by zero. With 1.0 the step works out to 0.25.
+        ' A zero peak, including one left by any nSetugou outside 0 to 19, becomes 1.0, and a step
+        ' that rounds to zero falls back to a quarter of the peak, so the scale below never divides
+        ' by zero. With 1.0 the step works out to 0.25.
         If MgBuf(3) = 0.0 Then MgBuf(3) = 1.0
         If QgBuf(3) = 0.0 Then QgBuf(3) = 1.0
 
