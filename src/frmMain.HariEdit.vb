@@ -191,7 +191,8 @@ Partial Public Class frmMain
     Private Sub Hari_Copy()
         ' Shifts beams nowHari..nHari up one slot from the top down, so nothing is overwritten.
         ' For example, nHari 3 and nowHari 2 become 4 beams, with slots 2 and 3 holding the same
-        ' beam.
+        ' beam. With no row selected nowHari is 0, slot 0 is scratch space, and nothing is copied.
+        If nowHari = 0 Then Exit Sub
         nHari = nHari + 1
         ReDim Preserve mHari(nHari)
 

@@ -204,9 +204,10 @@ Partial Public Class frmMain
             dlgInpHari = Nothing
             Show_Hari(True)
         Else
-            ' Cancel rolls back only nHari. The next add or delete ReDims mHari to the count
-            ' again.
+            ' Cancel rolls back nHari, and nowHari to the selected row. The next add or delete
+            ' ReDims mHari to the count again.
             nHari = nHari - 1
+            nowHari = Get_SelRow()
             dlgInpHari = Nothing
         End If
         Set_Btn()
@@ -225,8 +226,9 @@ Partial Public Class frmMain
     Private Sub Hari_Delete()
         Dim dResult As System.Windows.Forms.DialogResult
         Dim sMsg As String
-        ' nowHari indexes mHari directly, so it has to point at an existing opening before this
-        ' runs.
+        ' nowHari indexes mHari directly, so it has to point at an existing opening. It is 0 when no
+        ' row is selected, and then nothing is deleted.
+        If nowHari = 0 Then Exit Sub
         sMsg = "[" & mHari(nowHari).inH.sSign & "] を削除します。"
         dResult = MessageBox.Show(sMsg, "削除", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button2)
         Select Case dResult

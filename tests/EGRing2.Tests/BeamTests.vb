@@ -95,6 +95,33 @@ Public Class BeamTests
         Assert.Equal({"[G4] を削除します。", "[G4] を削除します。"}, asked.ToArray())
         Assert.Equal({"G1", "G1", "G2"}, Column(f.dgvHari, 2))
         Assert.Equal("G2", mHari(nowHari).inH.sSign)
+
+        ' With no row selected, 複写 and 削除 on the toolbar change nothing; the row then selected
+        ' is the one asked for.
+        f.dgvHari.ClearSelection()
+        f.tsbHariCopy.PerformClick()
+        Assert.Equal({"G1", "G1", "G2"}, Column(f.dgvHari, 2))
+        Using m As New Modal
+            m.AddMsg(AddressOf asked.Add)
+            f.tsbHariDelete.PerformClick()
+            f.dgvHari.CurrentCell = f.dgvHari(2, 1)
+            f.tsbHariDelete.PerformClick()
+        End Using
+        Assert.Equal({"G1", "G2"}, Column(f.dgvHari, 2))
+
+        ' A cancelled 追加 leaves 削除 on the selected beam.
+        mHari(1).inH.sSign = "G0"
+        f.dgvHari.CurrentCell = f.dgvHari(2, 0)
+        Using m As New Modal
+            m.Add(Of frmInpHari)(Sub(d) d.Cancel_Button.PerformClick())
+            f.tsmHariAdd.PerformClick()
+        End Using
+        Using m As New Modal
+            m.AddMsg(AddressOf asked.Add)
+            f.tsmHariDelete.PerformClick()
+        End Using
+        Assert.Equal("[G0] を削除します。", asked.Last())
+        Assert.Equal({"G2"}, Column(f.dgvHari, 2))
     End Sub
 
     <Fact>
