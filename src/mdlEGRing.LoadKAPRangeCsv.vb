@@ -108,11 +108,17 @@ Partial Module mdlEGRing
                                         .inH.sSign = sKAPSP(i)
                                     Case 5
                                         .inH.sMHariSize = sKAPSP(i)
-                                        ' The size must contain a "-". For BH sizes the part after
-                                        ' it needs at least three "x"-separated values, and the
-                                        ' third goes to Get_Fillet_t. Other prefixes pass the
-                                        ' whole part after the dash to Get_Fillet_Size.
+                                        ' A size without a "-" (or none) drops the row, as in the
+                                        ' newer layout. For BH sizes the part after it needs at
+                                        ' least three "x"-separated values, and the third goes to
+                                        ' Get_Fillet_t. Other prefixes pass the whole part after
+                                        ' the dash to Get_Fillet_Size.
                                         hariz = .inH.sMHariSize.Split("-")
+                                        If UBound(hariz) < 1 Then
+                                            nHari = nHari - 1
+                                            ReDim Preserve mHari(nHari)
+                                            GoTo NextLine
+                                        End If
                                         Select Case hariz(0)
                                             Case "BH"
                                                 hariz2 = hariz(1).Split("x")

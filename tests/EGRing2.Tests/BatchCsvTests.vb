@@ -128,6 +128,15 @@ Public Class BatchCsvTests
             Assert.Equal({0.6, 0.6, 0.6, 0.011, 0.011}, {.D, .LD, .RD, .Ltw, .Rtw})
             Assert.Equal({"R2", "200N", "OK"}, {.mRing(1).sRingNo, .mRing(1).sDSizeNSF, .mRing(1).sHantei})
         End With
+
+        ' A KAP range csv of the older layout (24 columns), read through its menu: a row without a
+        ' main size is left out, as the newer layout leaves it out.
+        Dim range = Path.Combine(d, "range.csv")
+        File.WriteAllText(range, String.Join(vbCrLf, {"kaprangeデータ", "梁IDNo" & New String(","c, 23),
+            "K1,3F,X1,Y1,G1,H-600x200x11x17,325,,,325,325,1,8000", "K2,3F,X2,Y1,G2,,325,,,325,325,1,8000",
+            "K3,3F,X3,Y1,G3,H-500x200x10x16,325,,,325,325,1,6000"}) & vbCrLf, SJIS)
+        Menu_File(f.tsmKAPRImport, range, scope:=True)
+        Assert.Equal({"K1 H-600x200x11x17", "K3 H-500x200x10x16"}, mHari.Skip(1).Select(Function(h) h.inH.sIDNO & " " & h.inH.sMHariSize).ToArray())
     End Sub
 
     ' リング補強CSV判定付加: the ring csv read, checked and written beside it with its result columns.
