@@ -574,7 +574,10 @@ System.Diagnostics.Process.Start(sAppPath & "Manual2.pdf")
             nRet = MsgBox(sTmp, MsgBoxStyle.OkOnly, "補強領域設定終了")
             Exit Sub
         End If
-        If txtPassword.Text = "egring" Then
+        ' The password is kept as its SHA-256 in hex, as sha256sum prints it, in the setting
+        ' RegionPasswordHash.
+        sTmp = LCase(Replace(BitConverter.ToString(System.Security.Cryptography.SHA256.Create().ComputeHash(System.Text.Encoding.UTF8.GetBytes(txtPassword.Text))), "-", ""))
+        If sTmp = My.Settings.RegionPasswordHash Then
             frmRegion.Show(Me)
         Else
             sTmp = "パスワードが間違っています。"

@@ -43,6 +43,17 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        ' The 補強領域設定 password's SHA-256 in hex; the applicationSettings of EGRing2.exe.config
+        ' may give another.
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("bfdbe77f551003d8f3a60bd35173ae52fbb5b7364dc77127439a06c604e01e3f")> _
+        Public ReadOnly Property RegionPasswordHash() As String
+            Get
+                Return CType(Me("RegionPasswordHash"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 
